@@ -142,8 +142,8 @@ Partial Public Class Form1
             End Select
 
 
-            ' ic1 holds the column count. It is at most 26, so Int16 is enough.
-            ic1 = UBound(arr2, 2)
+            ' ic2 holds table B's column count. It is at most 26, so Int16 is enough.
+            ic2 = UBound(arr2, 2)
 
             ToolStripProgressBar1.Value = 65
 

@@ -7,8 +7,8 @@ Partial Public Class Form1
     Friend WithEvents ComboBox3 As System.Windows.Forms.ComboBox
 
     Private gr_row As Byte
-    Private d_column_id_a
-    Private d_column_id_b
+    Private d_column_id_a = CreateObject("scripting.dictionary")
+    Private d_column_id_b = CreateObject("scripting.dictionary")
     Private ir_table_b As Byte
 
     Private Sub ComboBox3_tabrow_b_SelectedValueChanged(sender As Object, e As EventArgs) Handles ComboBox3_tabrow_b.SelectedValueChanged

@@ -5,7 +5,7 @@ Partial Public Class Form1
 
     Friend WithEvents ComboBox4 As System.Windows.Forms.ComboBox
 
-    Private Sub Button15_Click(sender As Object, e As EventArgs)
+    Private Sub Button15_Click(sender As Object, e As EventArgs) Handles Button15.Click
         Try
             ' All four result lists empty means no comparison has run yet, so there is nothing to
             ' colour.
@@ -61,7 +61,7 @@ Partial Public Class Form1
             MsgBox("程序报错，" & ex.ToString)
         End Try
     End Sub
-    Private Sub Button13_Click(sender As Object, e As EventArgs)
+    Private Sub Button13_Click(sender As Object, e As EventArgs) Handles Button13.Click
         Dim kk As Long = 0
 
         dao_name_string = "原表A"
@@ -84,7 +84,7 @@ Partial Public Class Form1
         End With
         daochu_excel()
     End Sub
-    Private Sub Button14_Click(sender As Object, e As EventArgs)
+    Private Sub Button14_Click(sender As Object, e As EventArgs) Handles Button14.Click
         Dim kk As Long = 0
         dao_name_string = "原表B"
         arrcolor = Nothing

@@ -3,6 +3,7 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     Dim ic1 As Int16 '记录工作表列数
+    Dim ic2 As Int16
     Dim boor_table_a As Boolean '检查表A内容是否导入
     Dim shtf As Boolean
 

@@ -1,0 +1,6 @@
+''' <summary>
+''' Shown while Form1 loads.
+''' </summary>
+Public Class Form11
+
+End Class

@@ -1,0 +1,6 @@
+''' <summary>
+''' Progress window; created and never shown.
+''' </summary>
+Public Class Form7jinduline
+
+End Class
