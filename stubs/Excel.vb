@@ -190,11 +190,11 @@ Namespace Excel
             End Get
         End Property
 
-        Public Property Cells(RowIndex As Integer, ColumnIndex As Integer) As Range
+        Public Property Cells(RowIndex As Integer, ColumnIndex As Integer) As Object
             Get
                 Return New Range(Me, RowIndex, ColumnIndex, 1, 1)
             End Get
-            Set(value As Range)
+            Set(value As Object)
                 Cells(RowIndex, ColumnIndex).Value = value
             End Set
         End Property
@@ -234,11 +234,11 @@ Namespace Excel
             End Get
         End Property
 
-        Public Property Resize(RowSize As Integer, ColumnSize As Integer) As Range
+        Public Property Resize(RowSize As Integer, ColumnSize As Integer) As Object
             Get
                 Return New Range(sheet, row, column, RowSize, ColumnSize)
             End Get
-            Set(value As Range)
+            Set(value As Object)
                 Resize(RowSize, ColumnSize).Value = value
             End Set
         End Property

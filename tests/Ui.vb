@@ -12,6 +12,8 @@ Public Module Ui
     ''' <summary>The answer to a Yes/No message box.</summary>
     Public Answer As DialogResult = DialogResult.Yes
     Private host As Control
+    Private pendingDialog As FileDialog
+    Private pendingFile As String
 
     Friend ReadOnly Property Forms As Global.twotableduib.My.MyProject.MyForms
         Get
@@ -57,10 +59,23 @@ Public Module Ui
             If kind = "MessageBoxForm" Then
                 Messages.Add(CStr(open.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(open)))
                 open.DialogResult = Answer
-            ElseIf kind = "DialogForm" Then
-                open.DialogResult = DialogResult.OK
+            ElseIf kind = "DialogForm" And pendingDialog IsNot Nothing Then
+                ' Types the file name and presses Open or Save, as a user would.
+                Dim field = Function(name As String) GetType(FileDialog).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(pendingDialog)
+                CType(field("fileNameComboBox"), ComboBox).Text = pendingFile
+                Dim dialog = pendingDialog
+                pendingDialog = Nothing
+                GetType(FileDialog).GetMethod("OnClickOpenSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dialog, {Nothing, EventArgs.Empty})
             End If
         Next
+    End Sub
+
+    ''' <summary>
+    ''' The file that the next file dialog of the program is given.
+    ''' </summary>
+    Public Sub Choose(dialog As FileDialog, file As String)
+        pendingDialog = dialog
+        pendingFile = file
     End Sub
 
     Public Function Temp(name As String) As String
@@ -113,13 +128,13 @@ Public Module Ui
         Row(8, "吴十", 800), Row(10, "冯二", 1000)}
 
     Public Sub LoadA(file As String)
-        Forms.Form1.TextBox1.Text = file
-        Forms.Form1.du_ex_A()
+        Choose(Forms.Form1.OpenFileDialog1, file)
+        Forms.Form1.Button1.PerformClick()
     End Sub
 
     Public Sub LoadB(file As String)
-        Forms.Form1.TextBox2.Text = file
-        Forms.Form1.du_ex_B()
+        Choose(Forms.Form1.OpenFileDialog1, file)
+        Forms.Form1.Button2.PerformClick()
     End Sub
 
     ''' <summary>
@@ -139,7 +154,7 @@ Public Module Ui
 
     Public Function Cells(grid As DataGridView) As String()()
         Return grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).
-            Select(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(c.Value)).ToArray()).ToArray()
+            Select(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(c) $"{c.Value}").ToArray()).ToArray()
     End Function
 
     Public Function Keys(grid As DataGridView) As String()
