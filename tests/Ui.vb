@@ -59,7 +59,9 @@ Public Module Ui
             If kind = "MessageBoxForm" Then
                 Messages.Add(CStr(open.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(open)))
                 open.DialogResult = Answer
-            ElseIf kind = "DialogForm" And pendingDialog IsNot Nothing Then
+            ElseIf kind = "DialogForm" And pendingDialog Is Nothing Then
+                open.DialogResult = DialogResult.Cancel
+            ElseIf kind = "DialogForm" Then
                 ' Types the file name and presses Open or Save, as a user would.
                 Dim field = Function(name As String) GetType(FileDialog).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(pendingDialog)
                 CType(field("fileNameComboBox"), ComboBox).Text = pendingFile
@@ -98,6 +100,7 @@ Public Module Ui
         Dim workbook = excel.Workbooks.Add()
         For s = 0 To sheets.Length - 1
             Dim rows = sheets(s)
+            If rows.Length = 0 Then Continue For
             Dim values(rows.Length - 1, rows.Max(Function(r) r.Length) - 1) As Object
             For r = 0 To rows.Length - 1
                 For c = 0 To rows(r).Length - 1
