@@ -73,8 +73,7 @@ Public Class JobTests
     <Fact>
     Public Sub J5_ChooseHeaderRow()
         Run(Sub()
-                LoadA(Book("a.xlsx", TableA))
-                LoadB(Book("b.xlsx", TableB))
+                LoadTables()
                 With Forms.Form1
                     .ComboBox3_tabrow_a.SelectedIndex = 2
                     .ComboBox3_tabrow_b.SelectedIndex = 3
@@ -89,8 +88,7 @@ Public Class JobTests
     <Fact>
     Public Sub J6_AddKeyColumnPair()
         Run(Sub()
-                LoadA(Book("a.xlsx", TableA))
-                LoadB(Book("b.xlsx", TableB))
+                LoadTables()
                 With Forms.Form1
                     .ComboBox1.SelectedIndex = 0
                     .ComboBox2.SelectedIndex = 1
@@ -103,8 +101,7 @@ Public Class JobTests
     <Fact>
     Public Sub J7_ClearKeyColumns()
         Run(Sub()
-                LoadA(Book("a.xlsx", TableA))
-                LoadB(Book("b.xlsx", TableB))
+                LoadTables()
                 With Forms.Form1
                     .ComboBox1.SelectedIndex = 0
                     .ComboBox2.SelectedIndex = 0
@@ -121,8 +118,7 @@ Public Class JobTests
     <Fact>
     Public Sub J8_AddComparisonColumns()
         Run(Sub()
-                LoadA(Book("a.xlsx", TableA))
-                LoadB(Book("b.xlsx", TableB))
+                LoadTables()
                 With Forms.Form1
                     .TextBox3.Text = ""
                     .ComboBox1.SelectedIndex = 0

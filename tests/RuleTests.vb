@@ -122,8 +122,7 @@ Public Class RuleTests
     <Fact>
     Public Sub ComparisonColumnsAreJoinedByOneBar()
         Run(Sub()
-                LoadA(Book("a.xlsx", TableA))
-                LoadB(Book("b.xlsx", TableB))
+                LoadTables()
                 With Forms.Form1
                     .ComboBox1.SelectedIndex = 0
                     .ComboBox2.SelectedIndex = 0
@@ -146,8 +145,7 @@ Public Class RuleTests
     <Fact>
     Public Sub CompareRefusesAMissingTableOrKey()
         Run(Sub()
-                LoadA(Book("a.xlsx", TableA))
-                LoadB(Book("b.xlsx", TableB))
+                LoadTables()
                 With Forms.Form1
                     .Button3.PerformClick()
                     Assert.Equal("请先择A表主列", Messages.Last())

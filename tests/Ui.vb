@@ -140,13 +140,17 @@ Public Module Ui
         Forms.Form1.Button2.PerformClick()
     End Sub
 
+    Public Sub LoadTables()
+        LoadA(Book("a.xlsx", TableA))
+        LoadB(Book("b.xlsx", TableB))
+    End Sub
+
     ''' <summary>
     ''' Imports both tables, sets column A as the key pair and compares, by the given comparison
     ''' columns or by the key alone.
     ''' </summary>
     Public Sub Compare(Optional columns As String = "")
-        LoadA(Book("a.xlsx", TableA))
-        LoadB(Book("b.xlsx", TableB))
+        LoadTables()
         With Forms.Form1
             .ComboBox1.SelectedIndex = 0
             .ComboBox2.SelectedIndex = 0
