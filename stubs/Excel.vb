@@ -276,10 +276,7 @@ Namespace Excel
         ''' <summary>
         ''' "@" makes the cells text, so values written to them later are kept as text.
         ''' </summary>
-        Public Property NumberFormatLocal As String
-            Get
-                Return Cell(0, 0).CellStyle.GetDataFormatString()
-            End Get
+        Public WriteOnly Property NumberFormatLocal As String
             Set(value As String)
                 Restyle("format" & value, Sub(style) style.DataFormat = sheet.Owner.Book.CreateDataFormat().GetFormat(value))
             End Set
