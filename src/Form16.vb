@@ -6,7 +6,7 @@ Public Class Form16
 
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs)
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button2.Click
 
         Me.Close()
 

@@ -130,6 +130,8 @@ Public Class JobTests
                     Forms.Form16.ComboBox2.SelectedIndex = 2
                     Forms.Form16.Button1.PerformClick()
                     Assert.Equal("C-C", .TextBox3.Text)
+                    Forms.Form16.Button2.PerformClick()
+                    Assert.False(Application.OpenForms.OfType(Of Form16).Any())
                 End With
             End Sub)
     End Sub
