@@ -300,8 +300,9 @@ Partial Public Class Form1
 
 
             ' Picker items are the row numbers 1 to n at indexes 0 to n-1. So index i6a selects
-            ' the row after the header, and index n-1 selects the last row.
-            ComboBox5_up.SelectedIndex = i6a
+            ' the row after the header, or the last row when the header is the last, and index n-1
+            ' selects the last row.
+            ComboBox5_up.SelectedIndex = Math.Min(i6a, UBound(arr2, 1) - 1)
             ComboBox5_down.SelectedIndex = UBound(arr2, 1) - 1
 
             ComboBox3_tabrow_b.SelectedIndex = i6a - 1

@@ -338,9 +338,10 @@ Partial Public Class Form1
             SaveFileDialog1.Filter = "EXCEL文件(*.xlsx,*.xls,*.csv)|*.xlsx;*.xls;*.csv"
 
             SaveFileDialog1.Title = "保存文件"
+            SaveFileDialog1.FileName = ""
             SaveFileDialog1.ShowDialog()
-            ' When the dialog is cancelled, FileName is empty and the workbook stays open in the
-            ' visible Excel window.
+            ' FileName is emptied before the dialog, so when it is cancelled, FileName is empty and
+            ' the workbook stays open in the visible Excel window.
             If SaveFileDialog1.FileName <> "" Then
                 appworkbook.SaveAs(SaveFileDialog1.FileName)
                 appworkbook.Close

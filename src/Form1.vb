@@ -210,8 +210,9 @@ Partial Public Class Form1
                 End If
             End If
             ' The items are row numbers stored at index row - 1, so index row_intable_a selects
-            ' the row just below the header. For example, header row 2 selects item 3.
-            ComboBox3_up.SelectedIndex = row_intable_a '设置上端行数
+            ' the row just below the header. For example, header row 2 selects item 3. A header in
+            ' the last row selects that row.
+            ComboBox3_up.SelectedIndex = Math.Min(row_intable_a, UBound(arr1, 1) - 1) '设置上端行数
             ' Index rows - 1 selects the last row number.
             ComboBox3_down.SelectedIndex = UBound(arr1, 1) - 1  '设置下端行数
             ComboBox3_tabrow_a.SelectedIndex = row_intable_a - 1 '设置表格头所在行数选择

@@ -107,9 +107,11 @@ Public Class Form9chachong
                 Appsheet.Range("a1").Resize(UBound(colvalue, 1) + 1, UBound(colvalue, 2) + 1).Value = colvalue
                 Form1.SaveFileDialog1.Filter = "EXCEL文件(*.xlsx,*.xls,*.csv)|*.xlsx;*.xls;*.csv"
                 Form1.SaveFileDialog1.Title = "保存文件"
+                Form1.SaveFileDialog1.FileName = ""
                 Form1.SaveFileDialog1.ShowDialog()
-                ' The workbook is saved and Excel quit only when a file name is set. Otherwise the
-                ' workbook stays open in the visible Excel.
+                ' The workbook is saved and Excel quit only when a file name is set, which a
+                ' cancelled dialog leaves empty. Otherwise the workbook stays open in the visible
+                ' Excel.
                 If Form1.SaveFileDialog1.FileName <> "" Then appworkbook.SaveAs(Form1.SaveFileDialog1.FileName) : appworkbook.Close() : appexcel.Quit()
             End With
             MsgBox("导出成功")

@@ -61,9 +61,9 @@ Module Module6
                     Module2.Appsheet.Range("a1").Resize(UBound(mrr) + 1, UBound(mrr, 2) + 1) = mrr
                     For i = 0 To .Rows.Count - 1
                         For j = 0 To .Columns.Count - 1
-                            ' Only a red cell fore colour is carried over. Other grid styles are
-                            ' not copied.
-                            If .Rows(i).Cells(j).Style.ForeColor = Color.Red Then Module2.Appsheet.cells(i + 1, j + 1).font.color = Color.Red
+                            ' Only a red cell fore colour is carried over, as Excel's colour number.
+                            ' Other grid styles are not copied.
+                            If .Rows(i).Cells(j).Style.ForeColor = Color.Red Then Module2.Appsheet.cells(i + 1, j + 1).font.color = ColorTranslator.ToOle(Color.Red)
                         Next
                     Next
                     co = UBound(mrrb, 2)
@@ -101,7 +101,7 @@ Module Module6
                     ElseIf arrcolor(i) = "绿色" Then
                         Module2.Appsheet.range("a" & i).resize(1, j).Interior.Color = 5287936
                     ElseIf arrcolor(i) = "紫色" Then
-                        Module2.Appsheet.range("a" & i).resize(1, j).Interior.Color = Color.Purple
+                        Module2.Appsheet.range("a" & i).resize(1, j).Interior.Color = ColorTranslator.ToOle(Color.Purple)
                     End If
                 Next
             ElseIf Module2.Appsheet.name = "原表B" Then
@@ -116,7 +116,7 @@ Module Module6
                     ElseIf arrcolor(i) = "绿色" Then
                         Module2.Appsheet.range("a" & i).resize(1, j).Interior.Color = 5287936
                     ElseIf arrcolor(i) = "紫色" Then
-                        Module2.Appsheet.range("a" & i).resize(1, j).Interior.Color = Color.Purple
+                        Module2.Appsheet.range("a" & i).resize(1, j).Interior.Color = ColorTranslator.ToOle(Color.Purple)
                     End If
                 Next
             ElseIf Module2.Appsheet.name = "A表主列非一性" Then
@@ -138,9 +138,10 @@ Module Module6
             Form1.ToolStripProgressBar1.Value = 0
             Form1.SaveFileDialog1.Filter = "EXCEL文件(*.xlsx,*.xls,*.csv)|*.xlsx;*.xls;*.csv"
             Form1.SaveFileDialog1.Title = "保存文件"
+            Form1.SaveFileDialog1.FileName = ""
             Form1.SaveFileDialog1.ShowDialog()
-            ' Excel is closed only when a file name is present. Otherwise the workbook stays open
-            ' in the visible Excel window.
+            ' Excel is closed only when a file name is present, which a cancelled dialog leaves
+            ' empty. Otherwise the workbook stays open in the visible Excel window.
             If Form1.SaveFileDialog1.FileName <> "" Then
                 Module2.appworkbook.SaveAs(Form1.SaveFileDialog1.FileName)
                 Module2.appworkbook.Close()

@@ -371,8 +371,8 @@ Namespace Excel
     End Class
 
     ''' <summary>
-    ''' Font.Color, Interior.Color and Borders.LineStyle of a range. A colour is a
-    ''' System.System.Drawing.Color or Excel's number R + G*256 + B*65536.
+    ''' Font.Color, Interior.Color and Borders.LineStyle of a range. A colour is Excel's number
+    ''' R + G*256 + B*65536; like Excel, it takes no System.Drawing.Color.
     ''' </summary>
     Public Class Painter
         Private ReadOnly range As Range
@@ -385,13 +385,8 @@ Namespace Excel
 
         Public WriteOnly Property Color As Object
             Set(value As Object)
-                Dim rgb As System.Drawing.Color
-                If TypeOf value Is System.Drawing.Color Then
-                    rgb = CType(value, System.Drawing.Color)
-                Else
-                    Dim n = CInt(value)
-                    rgb = System.Drawing.Color.FromArgb(n And 255, (n >> 8) And 255, (n >> 16) And 255)
-                End If
+                Dim n = CInt(value)
+                Dim rgb = System.Drawing.Color.FromArgb(n And 255, (n >> 8) And 255, (n >> 16) And 255)
                 Dim xssf As New XSSFColor(New Byte() {rgb.R, rgb.G, rgb.B})
                 If part = "font" Then
                     range.Restyle(part & rgb.ToArgb(), Sub(style) style.SetFont(range.NewFont(xssf)))

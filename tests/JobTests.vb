@@ -318,6 +318,10 @@ Public Class JobTests
                         End Select
                         Messages.Clear()
                     Next
+                    ' A cancelled save dialog writes no file, not even over the last one chosen.
+                    IO.File.Delete(Temp("one.xlsx"))
+                    Forms.Form3.Button1.PerformClick()
+                    Assert.False(IO.File.Exists(Temp("one.xlsx")))
                 Finally
                     rsr = fcf
                 End Try
@@ -340,6 +344,9 @@ Public Class JobTests
                     Assert.Equal({"两表不同", "两表相同", "A表有B表无", "B表有A表无", "A表主列非一性", "B表主列非一性"},
                                  Enumerable.Range(0, 6).Select(Function(i) book.GetSheetAt(i).SheetName))
                     Assert.Equal("10", book.GetSheet("B表有A表无").GetRow(2).GetCell(0).StringCellValue)
+                    IO.File.Delete(file)
+                    Forms.Form1.Button9.PerformClick()
+                    Assert.False(IO.File.Exists(file))
                 Finally
                     rsr = fcf
                 End Try
@@ -382,6 +389,18 @@ Public Class JobTests
                     Messages.Clear()
                     .Button2_excel.PerformClick()
                     Assert.Equal(.Label3.Text, Assert.Single(Messages))
+                    rsr = namegj
+                    Try
+                        Dim file = Temp("list.xlsx")
+                        Choose(Forms.Form1.SaveFileDialog1, file)
+                        .Button2_excel.PerformClick()
+                        Assert.Equal("a", WorkbookFactory.Create(file).GetSheetAt(0).GetRow(0).GetCell(0).StringCellValue)
+                        IO.File.Delete(file)
+                        .Button2_excel.PerformClick()
+                        Assert.False(IO.File.Exists(file))
+                    Finally
+                        rsr = fcf
+                    End Try
                 End With
             End Sub)
     End Sub

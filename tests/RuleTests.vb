@@ -18,6 +18,10 @@ Public Class RuleTests
                     Assert.Equal("第1行", .ComboBox3_tabrow_b.Text)
                     Assert.Equal("2", .ComboBox5_up.Text)
                 End With
+                ' A sheet of a header row alone: the first row to compare is that last row.
+                LoadA(Book("header-only.xlsx", {Row("编号", "姓名", "金额")}))
+                LoadB(Book("header-only.xlsx", {Row("编号", "姓名", "金额")}))
+                Assert.Equal({"1", "1"}, {Forms.Form1.ComboBox3_up.Text, Forms.Form1.ComboBox5_up.Text})
             End Sub)
     End Sub
 
