@@ -307,8 +307,8 @@ Partial Public Class Form1
 
             ComboBox3_tabrow_b.SelectedIndex = i6a - 1
 
-            ' The grid row to bold is the second character of the picker text, minus one.
-            DataGridView2.Rows(Mid(ComboBox3_tabrow_b.Text, 2, 1) - 1).DefaultCellStyle.Font = New System.Drawing.Font("宋体", 9, FontStyle.Bold)
+            ' The grid row to bold is the number after the picker text's first character, minus one.
+            DataGridView2.Rows(Val(Mid(ComboBox3_tabrow_b.Text, 2)) - 1).DefaultCellStyle.Font = New System.Drawing.Font("宋体", 9, FontStyle.Bold)
             Me.GroupBox1.Controls.Clear()
             ComboBox2.Items.Clear()
             id_one()
@@ -537,8 +537,9 @@ Partial Public Class Form1
 
                     For i2a = 0 To UBound(mrrb, 2)
 
-                        ' Column names are letters from A, starting at Chr(65).
-                        .Columns.Add(i2a + 1, Chr(i2a + 65))
+                        ' Column names are letters from A, starting at Chr(65), and two letters
+                        ' from AA after Z.
+                        .Columns.Add(i2a + 1, If(i2a < 26, Chr(i2a + 65), Chr(i2a \ 26 + 64) & Chr(i2a Mod 26 + 65)))
 
                         .Columns(i2a).SortMode = DataGridViewColumnSortMode.NotSortable
 

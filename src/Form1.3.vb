@@ -30,9 +30,9 @@ Partial Public Class Form1
                 .RowsDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter    'all cells' alignment 
                 .ColumnHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter    'all column headers' alignment
                 For ii_tmp = 0 To UBound(mrrar1, 2)
-                    ' Headers are letters like Excel columns: index 0 gives A and index 25 gives
-                    ' Z.
-                    .Columns.Add(CStr(ii_tmp + 1), Chr(ii_tmp + 65))    'Add Columns
+                    ' Headers are letters like Excel columns: index 0 gives A, index 25 gives Z
+                    ' and index 26 gives AA.
+                    .Columns.Add(CStr(ii_tmp + 1), If(ii_tmp < 26, Chr(ii_tmp + 65), Chr(ii_tmp \ 26 + 64) & Chr(ii_tmp Mod 26 + 65)))    'Add Columns
                     .Columns(ii_tmp).SortMode = DataGridViewColumnSortMode.NotSortable    'forbid sort
                 Next
                 ' ar1_r is the last row index to show and must not exceed UBound(mrrar1, 1).
@@ -84,7 +84,7 @@ Partial Public Class Form1
                 .RowsDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter    'all cells' alignment 
                 .ColumnHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter    'all column headers' alignment
                 For ii_tmp = 0 To UBound(mrrar2, 2)
-                    .Columns.Add(CStr(ii_tmp + 1), Chr(ii_tmp + 65))    'Add Columns
+                    .Columns.Add(CStr(ii_tmp + 1), If(ii_tmp < 26, Chr(ii_tmp + 65), Chr(ii_tmp \ 26 + 64) & Chr(ii_tmp Mod 26 + 65)))    'Add Columns
                     .Columns(ii_tmp).SortMode = DataGridViewColumnSortMode.NotSortable    'forbid sort
                 Next
                 For i_tmp = 0 To ar2_r 'a新赋值
@@ -133,7 +133,7 @@ Partial Public Class Form1
                 .RowsDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter    'all cells' alignment 
                 .ColumnHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter    'all column headers' alignment
                 For ii_tmp = 0 To UBound(mrrx, 2)
-                    .Columns.Add(CStr(ii_tmp + 1), Chr(ii_tmp + 65))    'Add Columns
+                    .Columns.Add(CStr(ii_tmp + 1), If(ii_tmp < 26, Chr(ii_tmp + 65), Chr(ii_tmp \ 26 + 64) & Chr(ii_tmp Mod 26 + 65)))    'Add Columns
                     .Columns(ii_tmp).SortMode = DataGridViewColumnSortMode.NotSortable    'forbid sort
                 Next
                 For i_tmp = 0 To x_r
@@ -174,10 +174,9 @@ Partial Public Class Form1
         Try
 
             Dim test2 As Integer
-            ' Only the second character of the combo text is read, so only a single-digit row
-            ' number 1 to 9 can be chosen. Text with no digit there makes CByte throw, and the
-            ' Catch below reports it.
-            ir_table_a = CByte(Mid(ComboBox3_tabrow_a.Text, 2, 1))
+            ' The row number is read after the first character of the combo text, so rows 1 to 10
+            ' can be chosen. Text with no number there gives 0, and no row becomes bold.
+            ir_table_a = CByte(Val(Mid(ComboBox3_tabrow_a.Text, 2)))
 
             ' Only the first ten grid rows are restyled: the chosen row becomes bold and the rest
             ' regular. With fewer than ten rows, the loop stops at the last row that exists.

@@ -12,13 +12,12 @@ Partial Public Class Form1
     Private ir_table_b As Byte
 
     Private Sub ComboBox3_tabrow_b_SelectedValueChanged(sender As Object, e As EventArgs) Handles ComboBox3_tabrow_b.SelectedValueChanged
-        ' Only the second character of the selection is read as the header row number, so header
-        ' rows are limited to 1–9. A non-digit there fails the conversion to Byte, and this
-        ' handler has no Try to catch it.
-        ir_table_b = Mid(ComboBox3_tabrow_b.Text, 2, 1)
-        ' Only the first nine rows can be the header row, so at most nine rows are restyled. The
+        ' The number after the selection's first character is the header row, 1 to 10. Text with
+        ' no number there gives 0, and no row becomes bold.
+        ir_table_b = Val(Mid(ComboBox3_tabrow_b.Text, 2))
+        ' Only the first ten rows can be the header row, so at most ten rows are restyled. The
         ' chosen 1-based row becomes bold and the others regular.
-        If DataGridView2.Rows.Count < 9 Then
+        If DataGridView2.Rows.Count < 10 Then
             For i As Integer = 0 To DataGridView2.Rows.Count - 1
                 If i = ir_table_b - 1 Then
                     DataGridView2.Rows(ir_table_b - 1).DefaultCellStyle.Font = New Font("宋体", 9, FontStyle.Bold)
@@ -27,7 +26,7 @@ Partial Public Class Form1
                 End If
             Next
         Else
-            For i As Integer = 0 To 8
+            For i As Integer = 0 To 9
                 If i = ir_table_b - 1 Then
                     DataGridView2.Rows(ir_table_b - 1).DefaultCellStyle.Font = New Font("宋体", 9, FontStyle.Bold)
                 Else
@@ -246,7 +245,7 @@ Partial Public Class Form1
     Private Sub 数据查重ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 数据查重ToolStripMenuItem.Click
         Dim d_cc As Form9chachong = New Form9chachong
         If form_arr(9) = True Then
-            d_cc.Activate()
+            Application.OpenForms("Form9chachong").Activate()
             ToolStripProgressBar1.Value = 0
         Else
             d_cc.Show()
@@ -347,11 +346,11 @@ Partial Public Class Form1
                 .ComboBox2.Items.Clear()
                 For i = 0 To DataGridView1.Columns.Count - 1
                     ' Each item shows the column header plus that column's value in the chosen
-                    ' header row. The row is the single digit from the selection minus 1.
-                    .ComboBox1.Items.Add(DataGridView1.Columns(i).HeaderText & "(" & DataGridView1.Rows(CDbl(Mid(ComboBox3_tabrow_a.Text, 2, 1) - 1)).Cells(i).Value & ")")
+                    ' header row. The row is the number from the selection minus 1.
+                    .ComboBox1.Items.Add(DataGridView1.Columns(i).HeaderText & "(" & DataGridView1.Rows(CDbl(Val(Mid(ComboBox3_tabrow_a.Text, 2)) - 1)).Cells(i).Value & ")")
                 Next
                 For i = 0 To DataGridView2.Columns.Count - 1
-                    .ComboBox2.Items.Add(DataGridView2.Columns(i).HeaderText & "(" & DataGridView2.Rows(CDbl(Mid(ComboBox3_tabrow_b.Text, 2, 1) - 1)).Cells(i).Value & ")")
+                    .ComboBox2.Items.Add(DataGridView2.Columns(i).HeaderText & "(" & DataGridView2.Rows(CDbl(Val(Mid(ComboBox3_tabrow_b.Text, 2)) - 1)).Cells(i).Value & ")")
                 Next
             End With
         Catch ex As Exception

@@ -114,10 +114,9 @@ Partial Public Class Form1
         ReDim mrrx(UBound(mrrx, 1), UBound(idcolumn, 1) _
    + (UBound(Split(TextBox3.Text, "|")) + 1) * 3)
         For k = 0 To UBound(idcolumn, 1)
-            ' Only the second character of the header-row text is read. It must be a digit, so the
-            ' header row is 0-9.
-            mrrb(0, k) = arr1(CInt(Mid(ComboBox3_tabrow_a.Text, 2, 1)), idcolumn(k, 0))
-            mrrx(0, k) = arr1(CInt(Mid(ComboBox3_tabrow_a.Text, 2, 1)), idcolumn(k, 0))
+            ' The header row is the number after the first character of the header-row text.
+            mrrb(0, k) = arr1(CInt(Val(Mid(ComboBox3_tabrow_a.Text, 2))), idcolumn(k, 0))
+            mrrx(0, k) = arr1(CInt(Val(Mid(ComboBox3_tabrow_a.Text, 2))), idcolumn(k, 0))
         Next
 
         ToolStripProgressBar1.Minimum = 0
@@ -345,13 +344,13 @@ Partial Public Class Form1
 
 
             For k = 0 To UBound(cmpcolumn, 1)
-                mrrb(0, UBound(idcolumn, 1) + (k + 1) * 3 - 1) = arr1(CInt(Mid(ComboBox3_tabrow_a.Text, 2, 1)), cmpcolumn(k, 0))
+                mrrb(0, UBound(idcolumn, 1) + (k + 1) * 3 - 1) = arr1(CInt(Val(Mid(ComboBox3_tabrow_a.Text, 2))), cmpcolumn(k, 0))
 
-                mrrb(0, UBound(idcolumn, 1) + (k + 1) * 3) = arr2(CInt(Mid(ComboBox3_tabrow_b.Text, 2, 1)), cmpcolumn(k, 1))
+                mrrb(0, UBound(idcolumn, 1) + (k + 1) * 3) = arr2(CInt(Val(Mid(ComboBox3_tabrow_b.Text, 2))), cmpcolumn(k, 1))
 
-                mrrx(0, UBound(idcolumn, 1) + (k + 1) * 3 - 1) = arr1(CInt(Mid(ComboBox3_tabrow_a.Text, 2, 1)), cmpcolumn(k, 0))
+                mrrx(0, UBound(idcolumn, 1) + (k + 1) * 3 - 1) = arr1(CInt(Val(Mid(ComboBox3_tabrow_a.Text, 2))), cmpcolumn(k, 0))
 
-                mrrx(0, UBound(idcolumn, 1) + (k + 1) * 3) = arr2(CInt(Mid(ComboBox3_tabrow_b.Text, 2, 1)), cmpcolumn(k, 1))
+                mrrx(0, UBound(idcolumn, 1) + (k + 1) * 3) = arr2(CInt(Val(Mid(ComboBox3_tabrow_b.Text, 2))), cmpcolumn(k, 1))
             Next
 
             For i = 0 To UBound(keya)
@@ -499,16 +498,16 @@ Partial Public Class Form1
         ' columns are 1-based.
         For k = 1 To UBound(arr1, 2)
 
-            mrrar1(0, k - 1) = arr1(CInt(Mid(ComboBox3_tabrow_a.Text, 2, 1)), k)
-            mrr_not_id_ar1(0, k - 1) = arr1(CInt(Mid(ComboBox3_tabrow_a.Text, 2, 1)), k)
+            mrrar1(0, k - 1) = arr1(CInt(Val(Mid(ComboBox3_tabrow_a.Text, 2))), k)
+            mrr_not_id_ar1(0, k - 1) = arr1(CInt(Val(Mid(ComboBox3_tabrow_a.Text, 2))), k)
 
         Next
 
 
         For k = 1 To UBound(arr2, 2)
 
-            mrrar2(0, k - 1) = arr2(CInt(Mid(ComboBox3_tabrow_b.Text, 2, 1)), k)
-            mrr_not_id_ar2(0, k - 1) = arr2(CInt(Mid(ComboBox3_tabrow_b.Text, 2, 1)), k)
+            mrrar2(0, k - 1) = arr2(CInt(Val(Mid(ComboBox3_tabrow_b.Text, 2))), k)
+            mrr_not_id_ar2(0, k - 1) = arr2(CInt(Val(Mid(ComboBox3_tabrow_b.Text, 2))), k)
         Next
         ' This is set only on completion. Every early Exit Sub leaves panduan unchanged.
         panduan = "已对比"

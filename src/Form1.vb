@@ -216,9 +216,9 @@ Partial Public Class Form1
             ' Index rows - 1 selects the last row number.
             ComboBox3_down.SelectedIndex = UBound(arr1, 1) - 1  '设置下端行数
             ComboBox3_tabrow_a.SelectedIndex = row_intable_a - 1 '设置表格头所在行数选择
-            ' The grid row index is the second character of the header-row choice minus one,
-            ' because grid rows start at zero.
-            DataGridView1.Rows.Item(Mid(ComboBox3_tabrow_a.Text, 2, 1) - 1).DefaultCellStyle.Font = New Font("宋体", 9, FontStyle.Bold)
+            ' The grid row index is the number after the first character of the header-row choice
+            ' minus one, because grid rows start at zero.
+            DataGridView1.Rows.Item(Val(Mid(ComboBox3_tabrow_a.Text, 2)) - 1).DefaultCellStyle.Font = New Font("宋体", 9, FontStyle.Bold)
             GroupBox1.Controls.Clear()
             ComboBox1.Items.Clear()
             id_one() '将主键设置加入到组合列表中以备选择设置所有行的主键

@@ -62,7 +62,7 @@ Public Class Form9chachong
     End Sub
 
     Private Sub Form9chachong_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-
+        form_arr(9) = True
     End Sub
 
     Private Sub Form9chachong_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
