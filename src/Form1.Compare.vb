@@ -165,7 +165,6 @@ Partial Public Class Form1
 
         keya = dic1.Keys()
         keyb = dic2.keys()
-        Dim lll
         ''读取所有序号
         If TextBox3.Text = Nothing Then
             If MsgBox("是否只对比主列？", vbYesNo) = vbYes Then
@@ -175,9 +174,7 @@ Partial Public Class Form1
                     ToolStripProgressBar1.Value = z
                     rr = Split(dic1(keya(i)), "\")
 
-                    lll = dic2.exists(keya(i))
-
-                    If lll Then '''dic2中有相同数据
+                    If dic2.exists(keya(i)) Then '''dic2中有相同数据
 
                         '''将dic2中KEY值对应数组重新拆分，计算数组上限
                         '''如果dic2中相同的数据是多行的话
@@ -241,10 +238,7 @@ Partial Public Class Form1
                     ToolStripProgressBar1.Value = z
                     rr = Split(dic2(keyb(i)), "\")
 
-                    lll = dic1.exists(keyb(i))
-
-
-                    If lll = False Then
+                    If Not dic1.exists(keyb(i)) Then
 
                         For j = 1 To UBound(rr)
 
@@ -358,9 +352,7 @@ Partial Public Class Form1
                 ToolStripProgressBar1.Value = z
                 rr = Split(dic1(keya(i)), "\")
 
-                lll = dic2.exists(keya(i))
-
-                If lll Then
+                If dic2.exists(keya(i)) Then
 
                     rr1 = Split(dic2(keya(i)), "\")
 
@@ -456,9 +448,7 @@ Partial Public Class Form1
                 ToolStripProgressBar1.Value = z
                 rr = Split(dic2(keyb(i)), "\")
 
-                lll = dic1.exists(keyb(i))
-
-                If lll Then
+                If dic1.exists(keyb(i)) Then
 
                     rr1 = Split(dic1(keyb(i)), "\")
 

@@ -38,9 +38,6 @@ Partial Public Class Form1
 
         If TextBox2.Text <> "" Then
 
-            Dim dicttabb As Object = New Dictionary(Of Object, Object)
-            Dim dicttabc As Object = New Dictionary(Of Object, Object)
-
 
             ToolStripProgressBar1.Minimum = 0
             ToolStripProgressBar1.Maximum = 100
@@ -240,9 +237,7 @@ Partial Public Class Form1
                 ' to the row count.
                 ToolStripProgressBar1.Maximum = UBound(arr2, 1) + UBound(arr2, 1) \ 2
 
-                Dim iia As MsgBoxResult
-                iia = MsgBox("表格达" & UBound(arr2, 1) & "万行，是否只显示前100条数据？显示部分数据只是为了提高导入速度，并不影响数据全部导入软件", MsgBoxStyle.YesNo)
-                If iia = vbYes Then
+                If MsgBox("表格达" & UBound(arr2, 1) & "万行，是否只显示前100条数据？显示部分数据只是为了提高导入速度，并不影响数据全部导入软件", MsgBoxStyle.YesNo) = vbYes Then
                     CheckBox2.Checked = True
                 End If
 
@@ -383,7 +378,6 @@ Partial Public Class Form1
 
     '导入B表
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        Dim jindu As New Form7jinduline
         Try
 
             ComboBox2.Text = ""
@@ -440,9 +434,6 @@ Partial Public Class Form1
             tsetuseinfor()
         End If
 
-        Dim fso
-        fso = CreateObject("Scripting.FileSystemObject")
-
 
         ' An empty mqcstr is looked up under the key "1".
         Dim ssr As Object = mqcstr
@@ -482,9 +473,6 @@ Partial Public Class Form1
             rsr = fcf
             Text = Text & "_" & rsr
         End If
-
-
-        fso = Nothing
 
         newform11.Close()
 
@@ -578,10 +566,6 @@ Partial Public Class Form1
                         ' group are compared; Option Compare Text makes this comparison ignore
                         ' letter case, so "abc" and "ABC" are not marked red.
                         For i2a = i1a To .Columns.Count - 1 Step 3
-
-                            Dim er As Object = .Rows(i4a).Cells(i2a).Value
-                            Dim san As Object = .Rows(i4a).Cells(i2a + 1).Value
-
 
                             If CStr(.Rows(i4a).Cells(i2a).Value) <> CStr(.Rows(i4a).Cells(i2a + 1).Value) Then
 

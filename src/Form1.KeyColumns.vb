@@ -45,7 +45,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Button10_daor_a_Click(sender As Object, e As EventArgs) Handles Button10_daor_a.Click
-        Dim r1, r2, c1, c2 As Integer
+        Dim r2, c2 As Integer
         Dim rr As Long = 0
         Dim r As Long = 0
         Dim c As Integer = 0
@@ -101,7 +101,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Button11_daor_b_Click(sender As Object, e As EventArgs) Handles Button11_daor_b.Click
-        Dim r1, r2, c1, c2 As Integer
+        Dim r2, c2 As Integer
         Dim rr As Long = 0
         Dim r As Long = 0
         Dim c As Integer = 0
@@ -289,7 +289,7 @@ Partial Public Class Form1
                 MsgBox("B表" & Mid(ComboBox2.Text, 1, 1) & "列已设置为主列，不能重复添加")
                 Exit Sub
             End If
-            Dim l, l2 As Control
+            Dim l As Control
             l = New Label
             Call row_cler()
             gr_row = gr_row + 1

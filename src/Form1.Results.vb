@@ -212,7 +212,6 @@ Partial Public Class Form1
     End Sub
 
     Private Sub ComboBox_sheetname_a_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox_sheetname_a.SelectedIndexChanged
-        Dim f7 As New Form7jinduline
         ' The first selection change after startup only sets the flag; reading starts from the
         ' second change. The flag is cleared during du_ex_A, so a change raised while it runs does
         ' not start another read.
@@ -249,8 +248,6 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
-        Dim arr_i As Integer
-        Dim arr_ii As Integer
         Dim blank_tmp As Boolean = False
 
 

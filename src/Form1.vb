@@ -29,8 +29,6 @@ Partial Public Class Form1
         ' refused.
         If Len(Module5.mqcstr) = 0 Then rsr = fcf
         If TextBox1.Text <> "" Then '执行导入表A中的数据
-            Dim adic1 As New Dictionary(Of Object, Object)
-            Dim adic2 As New Dictionary(Of Object, Object)
             ToolStripProgressBar1.Minimum = 0
             ToolStripProgressBar1.Maximum = 100 '设置进度条
             ToolStripProgressBar1.Value = 30 '设置进度条
@@ -174,8 +172,7 @@ Partial Public Class Form1
                 ' This branch is reached only with 100000 rows or more, so the first 100 rows
                 ' always exist.
                 ToolStripProgressBar1.Maximum = UBound(arr1, 1) + UBound(arr1, 1) \ 2 '设置进度条
-                Dim iics As MsgBoxResult = MsgBox("表格达" & UBound(arr1, 1) & "行，是否只显示前100条数据？显示部分数据只是为了提高导入速度，并不影响数据全部导入软件", MsgBoxStyle.YesNo)
-                If iics = MsgBoxResult.Yes Then
+                If MsgBox("表格达" & UBound(arr1, 1) & "行，是否只显示前100条数据？显示部分数据只是为了提高导入速度，并不影响数据全部导入软件", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     CheckBox1.Checked = True
                 End If
                 For ic_row = 1 To UBound(arr1, 1)

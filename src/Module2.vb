@@ -86,7 +86,6 @@ Module Module2
     Public d_id_table_b_row_bt = CreateObject("scripting.dictionary")
     Public duerr(,) As Object
     Public Sub du_ex()
-        Dim a As String = ""
 
     End Sub
     ''' <summary>

@@ -18,9 +18,6 @@ Module Module6
     Public Sub daochu_excel()
         Dim i As Long
         Dim j As Integer
-        Dim co As Integer
-        Dim cco As Integer
-        Dim wang As Integer
         Dim xianzhi As Boolean
         Try
             If mrrx Is Nothing Or mrrb Is Nothing Or mrrar1 Is Nothing Or mrrar2 Is Nothing Then
@@ -66,7 +63,6 @@ Module Module6
                             If .Rows(i).Cells(j).Style.ForeColor = Color.Red Then Module2.Appsheet.cells(i + 1, j + 1).font.color = ColorTranslator.ToOle(Color.Red)
                         Next
                     Next
-                    co = UBound(mrrb, 2)
                 End With
             ElseIf Module2.Appsheet.name = "两表相同" Then
                 With Form8.DataGridView1

@@ -1,5 +1,5 @@
 ' Stand-in for the Windows Scripting runtime (scrrun.dll), which can't be had here: CreateObject
-' finds these classes by their ProgId. Only the members that the program calls.
+' finds this class by its ProgId. Only the members that the program calls.
 Imports System.Collections.Specialized
 Imports System.Runtime.InteropServices
 
@@ -42,13 +42,6 @@ Namespace Scripting
         Public Sub RemoveAll()
             items.Clear()
         End Sub
-    End Class
-
-    ''' <summary>
-    ''' The program creates one and calls nothing on it.
-    ''' </summary>
-    <ProgId("Scripting.FileSystemObject")>
-    Public Class FileSystemObject
     End Class
 
 End Namespace
