@@ -26,34 +26,34 @@ Partial Public Class Form1
                     ' Order matters here: later loops overwrite earlier ones, so a row in several
                     ' lists ends up purple over yellow over red over green.
                     For ii = 0 To this_sht_r_b_x.Count - 1
-                        ' The lists hold 1-based row numbers that pass through text; subtracting 1
-                        ' gives the grid's 0-based index, e.g. a stored 3 paints Rows(2).
-                        .Rows(this_sht_r_b_x.Item(ii).ToString - 1).DefaultCellStyle.BackColor = Color.Green
+                        ' The lists hold 1-based row numbers; subtracting 1 gives the grid's 0-based
+                        ' index, e.g. a stored 3 paints Rows(2).
+                        .Rows(this_sht_r_b_x(ii) - 1).DefaultCellStyle.BackColor = Color.Green
                     Next
                     For ii = 0 To this_sht_r_b_b.Count - 1
-                        .Rows(this_sht_r_b_b.Item(ii).ToString - 1).DefaultCellStyle.BackColor = Color.Red
+                        .Rows(this_sht_r_b_b(ii) - 1).DefaultCellStyle.BackColor = Color.Red
                     Next
                     For ii = 0 To this_sht_r_b_dy.Count - 1
-                        .Rows(this_sht_r_b_dy.Item(ii).ToString - 1).DefaultCellStyle.BackColor = Color.Yellow
+                        .Rows(this_sht_r_b_dy(ii) - 1).DefaultCellStyle.BackColor = Color.Yellow
                     Next
                     For ii = 0 To this_sht_r_b_not_dy.Count - 1
-                        .Rows(this_sht_r_b_not_dy.Item(ii).ToString - 1).DefaultCellStyle.BackColor = Color.Purple
+                        .Rows(this_sht_r_b_not_dy(ii) - 1).DefaultCellStyle.BackColor = Color.Purple
                     Next
                 ElseIf ComboBox4.Text = "着色相同" Then
                     For ii = 0 To this_sht_r_b_x.Count - 1
-                        .Rows(this_sht_r_b_x.Item(ii).ToString - 1).DefaultCellStyle.BackColor = Color.Green
+                        .Rows(this_sht_r_b_x(ii) - 1).DefaultCellStyle.BackColor = Color.Green
                     Next
                 ElseIf ComboBox4.Text = "着色不同" Then
                     For ii = 0 To this_sht_r_b_b.Count - 1
-                        .Rows(this_sht_r_b_b.Item(ii).ToString - 1).DefaultCellStyle.BackColor = Color.Red
+                        .Rows(this_sht_r_b_b(ii) - 1).DefaultCellStyle.BackColor = Color.Red
                     Next
                 ElseIf ComboBox4.Text = "着色B表有A表无" Then
                     For ii = 0 To this_sht_r_b_dy.Count - 1
-                        .Rows(this_sht_r_b_dy.Item(ii).ToString - 1).DefaultCellStyle.BackColor = Color.Yellow
+                        .Rows(this_sht_r_b_dy(ii) - 1).DefaultCellStyle.BackColor = Color.Yellow
                     Next
                 ElseIf ComboBox4.Text = "着色主列非唯一" Then
                     For ii = 0 To this_sht_r_b_not_dy.Count - 1
-                        .Rows(this_sht_r_b_not_dy.Item(ii).ToString - 1).DefaultCellStyle.BackColor = Color.Purple
+                        .Rows(this_sht_r_b_not_dy(ii) - 1).DefaultCellStyle.BackColor = Color.Purple
                     Next
                 End If
             End With

@@ -94,8 +94,8 @@ Partial Public Class Form1
         For i = 0 To UBound(idcolumn, 1)
             ' Each key control's text must have "-" in it. The A column letter is the 6th
             ' character before the dash, and the B letter is the first character after it.
-            idcolumn(i, 0) = Mid(Split(GroupBox1.Controls("第" & CStr(i + 1) & "主列").Text, "-")(0), 6, 1)
-            idcolumn(i, 1) = Microsoft.VisualBasic.Left(Split(GroupBox1.Controls("第" & CStr(i + 1) & "主列").Text, "-")(1), 1)
+            idcolumn(i, 0) = Mid(Split(GroupBox1.Controls("第" & i + 1 & "主列").Text, "-")(0), 6, 1)
+            idcolumn(i, 1) = Microsoft.VisualBasic.Left(Split(GroupBox1.Controls("第" & i + 1 & "主列").Text, "-")(1), 1)
         Next
 
         For i = 0 To UBound(idcolumn, 1)
@@ -115,8 +115,8 @@ Partial Public Class Form1
    + (UBound(Split(TextBox3.Text, "|")) + 1) * 3)
         For k = 0 To UBound(idcolumn, 1)
             ' The header row is the number after the first character of the header-row text.
-            mrrb(0, k) = arr1(CInt(Val(Mid(ComboBox3_tabrow_a.Text, 2))), idcolumn(k, 0))
-            mrrx(0, k) = arr1(CInt(Val(Mid(ComboBox3_tabrow_a.Text, 2))), idcolumn(k, 0))
+            mrrb(0, k) = arr1(Val(Mid(ComboBox3_tabrow_a.Text, 2)), idcolumn(k, 0))
+            mrrx(0, k) = arr1(Val(Mid(ComboBox3_tabrow_a.Text, 2)), idcolumn(k, 0))
         Next
 
         ToolStripProgressBar1.Minimum = 0
@@ -198,7 +198,7 @@ Partial Public Class Form1
 
                             ' A key-only match with one row on each side is recorded as identical.
                             ' rr1(1) is the single B row paired with every A row.
-                            this_sht_r_b_x.Add(CLng(rr1(1)))
+                            this_sht_r_b_x.Add(rr1(1))
                             '''如果只是一行，就将相同数据写到x表中，写入x表数组， 
 
                             For j = 1 To UBound(rr)
@@ -338,13 +338,13 @@ Partial Public Class Form1
 
 
             For k = 0 To UBound(cmpcolumn, 1)
-                mrrb(0, UBound(idcolumn, 1) + (k + 1) * 3 - 1) = arr1(CInt(Val(Mid(ComboBox3_tabrow_a.Text, 2))), cmpcolumn(k, 0))
+                mrrb(0, UBound(idcolumn, 1) + (k + 1) * 3 - 1) = arr1(Val(Mid(ComboBox3_tabrow_a.Text, 2)), cmpcolumn(k, 0))
 
-                mrrb(0, UBound(idcolumn, 1) + (k + 1) * 3) = arr2(CInt(Val(Mid(ComboBox3_tabrow_b.Text, 2))), cmpcolumn(k, 1))
+                mrrb(0, UBound(idcolumn, 1) + (k + 1) * 3) = arr2(Val(Mid(ComboBox3_tabrow_b.Text, 2)), cmpcolumn(k, 1))
 
-                mrrx(0, UBound(idcolumn, 1) + (k + 1) * 3 - 1) = arr1(CInt(Val(Mid(ComboBox3_tabrow_a.Text, 2))), cmpcolumn(k, 0))
+                mrrx(0, UBound(idcolumn, 1) + (k + 1) * 3 - 1) = arr1(Val(Mid(ComboBox3_tabrow_a.Text, 2)), cmpcolumn(k, 0))
 
-                mrrx(0, UBound(idcolumn, 1) + (k + 1) * 3) = arr2(CInt(Val(Mid(ComboBox3_tabrow_b.Text, 2))), cmpcolumn(k, 1))
+                mrrx(0, UBound(idcolumn, 1) + (k + 1) * 3) = arr2(Val(Mid(ComboBox3_tabrow_b.Text, 2)), cmpcolumn(k, 1))
             Next
 
             For i = 0 To UBound(keya)
@@ -488,16 +488,16 @@ Partial Public Class Form1
         ' columns are 1-based.
         For k = 1 To UBound(arr1, 2)
 
-            mrrar1(0, k - 1) = arr1(CInt(Val(Mid(ComboBox3_tabrow_a.Text, 2))), k)
-            mrr_not_id_ar1(0, k - 1) = arr1(CInt(Val(Mid(ComboBox3_tabrow_a.Text, 2))), k)
+            mrrar1(0, k - 1) = arr1(Val(Mid(ComboBox3_tabrow_a.Text, 2)), k)
+            mrr_not_id_ar1(0, k - 1) = arr1(Val(Mid(ComboBox3_tabrow_a.Text, 2)), k)
 
         Next
 
 
         For k = 1 To UBound(arr2, 2)
 
-            mrrar2(0, k - 1) = arr2(CInt(Val(Mid(ComboBox3_tabrow_b.Text, 2))), k)
-            mrr_not_id_ar2(0, k - 1) = arr2(CInt(Val(Mid(ComboBox3_tabrow_b.Text, 2))), k)
+            mrrar2(0, k - 1) = arr2(Val(Mid(ComboBox3_tabrow_b.Text, 2)), k)
+            mrr_not_id_ar2(0, k - 1) = arr2(Val(Mid(ComboBox3_tabrow_b.Text, 2)), k)
         Next
         ' This is set only on completion. Every early Exit Sub leaves panduan unchanged.
         panduan = "已对比"

@@ -347,10 +347,10 @@ Partial Public Class Form1
                 For i = 0 To DataGridView1.Columns.Count - 1
                     ' Each item shows the column header plus that column's value in the chosen
                     ' header row. The row is the number from the selection minus 1.
-                    .ComboBox1.Items.Add(DataGridView1.Columns(i).HeaderText & "(" & DataGridView1.Rows(CDbl(Val(Mid(ComboBox3_tabrow_a.Text, 2)) - 1)).Cells(i).Value & ")")
+                    .ComboBox1.Items.Add(DataGridView1.Columns(i).HeaderText & "(" & DataGridView1.Rows(Val(Mid(ComboBox3_tabrow_a.Text, 2)) - 1).Cells(i).Value & ")")
                 Next
                 For i = 0 To DataGridView2.Columns.Count - 1
-                    .ComboBox2.Items.Add(DataGridView2.Columns(i).HeaderText & "(" & DataGridView2.Rows(CDbl(Val(Mid(ComboBox3_tabrow_b.Text, 2)) - 1)).Cells(i).Value & ")")
+                    .ComboBox2.Items.Add(DataGridView2.Columns(i).HeaderText & "(" & DataGridView2.Rows(Val(Mid(ComboBox3_tabrow_b.Text, 2)) - 1).Cells(i).Value & ")")
                 Next
             End With
         Catch ex As Exception
@@ -389,34 +389,34 @@ Partial Public Class Form1
                     ' colours overwrite earlier ones. Purple (non-unique key) wins, then yellow,
                     ' red and green.
                     For i = 0 To this_sht_r_a_x.Count - 1
-                        ' The lists hold 1-based row numbers of any type. They are converted
-                        ' through text, and 1 is subtracted to get the grid index.
-                        .Rows(CDbl(this_sht_r_a_x(i).ToString) - 1).DefaultCellStyle.BackColor = Color.Green
+                        ' The lists hold 1-based row numbers, so 1 is subtracted to get the grid
+                        ' index.
+                        .Rows(this_sht_r_a_x(i) - 1).DefaultCellStyle.BackColor = Color.Green
                     Next
                     For i = 0 To this_sht_r_a_b.Count - 1
-                        .Rows(CDbl(this_sht_r_a_b(i).ToString) - 1).DefaultCellStyle.BackColor = Color.Red
+                        .Rows(this_sht_r_a_b(i) - 1).DefaultCellStyle.BackColor = Color.Red
                     Next
                     For i = 0 To this_sht_r_a_dy.Count - 1
-                        .Rows(CDbl(this_sht_r_a_dy(i).ToString) - 1).DefaultCellStyle.BackColor = Color.Yellow
+                        .Rows(this_sht_r_a_dy(i) - 1).DefaultCellStyle.BackColor = Color.Yellow
                     Next
                     For i = 0 To this_sht_r_a_not_dy.Count - 1
-                        .Rows(CDbl(this_sht_r_a_not_dy(i).ToString) - 1).DefaultCellStyle.BackColor = Color.Purple
+                        .Rows(this_sht_r_a_not_dy(i) - 1).DefaultCellStyle.BackColor = Color.Purple
                     Next
                 ElseIf ComboBox3.Text = "着色相同" Then
                     For i = 0 To this_sht_r_a_x.Count - 1
-                        .Rows(CDbl(this_sht_r_a_x(i).ToString) - 1).DefaultCellStyle.BackColor = Color.Green
+                        .Rows(this_sht_r_a_x(i) - 1).DefaultCellStyle.BackColor = Color.Green
                     Next
                 ElseIf ComboBox3.Text = "着色不同" Then
                     For i = 0 To this_sht_r_a_b.Count - 1
-                        .Rows(CDbl(this_sht_r_a_b(i).ToString) - 1).DefaultCellStyle.BackColor = Color.Red
+                        .Rows(this_sht_r_a_b(i) - 1).DefaultCellStyle.BackColor = Color.Red
                     Next
                 ElseIf ComboBox3.Text = "着色A表有B表无" Then
                     For i = 0 To this_sht_r_a_dy.Count - 1
-                        .Rows(CDbl(this_sht_r_a_dy(i).ToString) - 1).DefaultCellStyle.BackColor = Color.Yellow
+                        .Rows(this_sht_r_a_dy(i) - 1).DefaultCellStyle.BackColor = Color.Yellow
                     Next
                 ElseIf ComboBox3.Text = "着色主列非唯一" Then
                     For i = 0 To this_sht_r_a_not_dy.Count - 1
-                        .Rows(CDbl(this_sht_r_a_not_dy(i).ToString) - 1).DefaultCellStyle.BackColor = Color.Purple
+                        .Rows(this_sht_r_a_not_dy(i) - 1).DefaultCellStyle.BackColor = Color.Purple
                     Next
                 End If
             End With

@@ -176,7 +176,7 @@ Partial Public Class Form1
             Dim test2 As Integer
             ' The row number is read after the first character of the combo text, so rows 1 to 10
             ' can be chosen. Text with no number there gives 0, and no row becomes bold.
-            ir_table_a = CByte(Val(Mid(ComboBox3_tabrow_a.Text, 2)))
+            ir_table_a = Val(Mid(ComboBox3_tabrow_a.Text, 2))
 
             ' Only the first ten grid rows are restyled: the chosen row becomes bold and the rest
             ' regular. With fewer than ten rows, the loop stops at the last row that exists.

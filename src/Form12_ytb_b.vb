@@ -13,19 +13,19 @@ Public Class Form12_ytb_b
 
                 For i = 0 To this_sht_r_b_x.Count - 1
                     ' Entries are 1-based row numbers, so 1 is subtracted to get the grid index.
-                    .Rows(this_sht_r_b_x(i).ToString - 1).DefaultCellStyle.BackColor = Color.Green 'x
+                    .Rows(this_sht_r_b_x(i) - 1).DefaultCellStyle.BackColor = Color.Green 'x
                 Next
 
                 For i = 0 To this_sht_r_b_b.Count - 1
-                    .Rows(this_sht_r_b_b(i).ToString - 1).DefaultCellStyle.BackColor = Color.Red 'b
+                    .Rows(this_sht_r_b_b(i) - 1).DefaultCellStyle.BackColor = Color.Red 'b
                 Next
 
                 For i = 0 To this_sht_r_b_dy.Count - 1
-                    .Rows(this_sht_r_b_dy(i).ToString - 1).DefaultCellStyle.BackColor = Color.Yellow 'dy
+                    .Rows(this_sht_r_b_dy(i) - 1).DefaultCellStyle.BackColor = Color.Yellow 'dy
                 Next
 
                 For i = 0 To this_sht_r_b_not_dy.Count - 1
-                    .Rows(this_sht_r_b_not_dy(i).ToString - 1).DefaultCellStyle.BackColor = Color.Purple '仅着紫色
+                    .Rows(this_sht_r_b_not_dy(i) - 1).DefaultCellStyle.BackColor = Color.Purple '仅着紫色
                 Next
 
 

@@ -97,7 +97,7 @@ Public Class Form3
             For i = 1 To UBound(arr1, 2)
                 ' Row 0 takes the table A row chosen in Form1, indexed by the number after the combo
                 ' text's first character.
-                .Rows(0).Cells(jh + i).Value = arr1((Val(Mid(Form1.ComboBox3_tabrow_a.Text, 2))), i)
+                .Rows(0).Cells(jh + i).Value = arr1(Val(Mid(Form1.ComboBox3_tabrow_a.Text, 2)), i)
             Next
             ' Grid rows without a key in d_id_table_a_row_bt keep empty appended cells.
             For kk = 1 To UBound(mrrb, 1)
@@ -126,7 +126,7 @@ Public Class Form3
         Next
         With DataGridView1
             For i = 1 To UBound(arr2, 2) ' 仅生成第一行数据
-                .Rows(0).Cells(jh + i).Value = arr2((Val(Mid(Form1.ComboBox3_tabrow_b.Text, 2))), i)
+                .Rows(0).Cells(jh + i).Value = arr2(Val(Mid(Form1.ComboBox3_tabrow_b.Text, 2)), i)
             Next
 
             For kk = 1 To UBound(mrrb, 1)

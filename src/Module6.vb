@@ -30,9 +30,8 @@ Module Module6
                 Form1.ToolStripProgressBar1.Value = 0
                 Exit Sub
             End If
-            ' MsgBox returns 6 for Yes. Text format keeps Excel from turning long digit strings
-            ' into rounded numbers.
-            If MsgBox("是否将导出Excel格式设置为文本，如有长数字需显示建议设为文本", MsgBoxStyle.YesNo) = 6 Then xianzhi = True
+            ' Text format keeps Excel from turning long digit strings into rounded numbers.
+            If MsgBox("是否将导出Excel格式设置为文本，如有长数字需显示建议设为文本", MsgBoxStyle.YesNo) = vbYes Then xianzhi = True
             Form1.ToolStripProgressBar1.Minimum = 0
             Module2.appworkbook = Module2.appexcel.Workbooks.Add
             Module2.appexcel.Visible = True
@@ -89,11 +88,10 @@ Module Module6
                 ' line up with the rows written above. Index 0 is skipped.
                 For i = 1 To UBound(arrcolor)
                     If arrcolor(i) = "红色" Then
-                        ' Excel colours are R + G*256 + B*65536, so 255 is pure red.
-                        Module2.Appsheet.range("a" & i).resize(1, j).Interior.Color = 255
+                        ' Excel colours are R + G*256 + B*65536, as ColorTranslator.ToOle gives them.
+                        Module2.Appsheet.range("a" & i).resize(1, j).Interior.Color = ColorTranslator.ToOle(Color.Red)
                     ElseIf arrcolor(i) = "黄色" Then
-                        ' 65535 = 255 + 255*256, red plus green, which is yellow.
-                        Module2.Appsheet.range("a" & i).resize(1, j).Interior.Color = 65535
+                        Module2.Appsheet.range("a" & i).resize(1, j).Interior.Color = ColorTranslator.ToOle(Color.Yellow)
                     ElseIf arrcolor(i) = "绿色" Then
                         Module2.Appsheet.range("a" & i).resize(1, j).Interior.Color = 5287936
                     ElseIf arrcolor(i) = "紫色" Then
@@ -106,9 +104,9 @@ Module Module6
                 j = UBound(arr2, 2)
                 For i = 1 To UBound(arrcolor)
                     If arrcolor(i) = "红色" Then
-                        Module2.Appsheet.range("a" & i).resize(1, j).Interior.Color = 255
+                        Module2.Appsheet.range("a" & i).resize(1, j).Interior.Color = ColorTranslator.ToOle(Color.Red)
                     ElseIf arrcolor(i) = "黄色" Then
-                        Module2.Appsheet.range("a" & i).resize(1, j).Interior.Color = 65535
+                        Module2.Appsheet.range("a" & i).resize(1, j).Interior.Color = ColorTranslator.ToOle(Color.Yellow)
                     ElseIf arrcolor(i) = "绿色" Then
                         Module2.Appsheet.range("a" & i).resize(1, j).Interior.Color = 5287936
                     ElseIf arrcolor(i) = "紫色" Then
