@@ -66,11 +66,11 @@ Partial Public Class Form1
 
         dao_name_string = "原表A"
         arrcolor = Nothing
-        ReDim arrcolor(UBound(Module2.arr1))
+        ReDim arrcolor(UBound(arr1))
         With DataGridView1
             ' Entry kk+1 holds the colour name of grid row kk, so slot 0 is never set, and rows in
             ' any other colour, such as white, stay Nothing.
-            For kk = 0 To UBound(Module2.arr1)
+            For kk = 0 To UBound(arr1)
                 If .Rows(kk).DefaultCellStyle.BackColor = Color.Yellow Then
                     arrcolor(kk + 1) = "黄色"
                 ElseIf .Rows(kk).DefaultCellStyle.BackColor = Color.Green Then

@@ -6,7 +6,7 @@ Imports System.Data.OleDb
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Sub teste()
+    Sub compare_tables()
         Dim i As Long = 0
         Dim j As Long = 0
         Dim k As Integer = 0
@@ -306,7 +306,7 @@ Partial Public Class Form1
                 If Not s_a.Contains(Myr1) Then
 
 
-                    MsgBox("对比列" & Myr1 & "不是A表数据列，请重新设置", , Str)
+                    MsgBox("对比列" & Myr1 & "不是A表数据列，请重新设置", , app_title)
                     ToolStripProgressBar1.Value = 0
                     Exit Sub
                 Else
@@ -315,7 +315,7 @@ Partial Public Class Form1
 
                 If Not s_b.Contains(myr2) Then
 
-                    MsgBox("对比列" & myr2 & "不是B表数据列，请重新设置", , Str)
+                    MsgBox("对比列" & myr2 & "不是B表数据列，请重新设置", , app_title)
                     ToolStripProgressBar1.Value = 0
                     Exit Sub
                 Else

@@ -306,7 +306,7 @@ Partial Public Class Form1
             DataGridView2.Rows(Val(Mid(ComboBox3_tabrow_b.Text, 2)) - 1).DefaultCellStyle.Font = New System.Drawing.Font("宋体", 9, FontStyle.Bold)
             Me.GroupBox1.Controls.Clear()
             ComboBox2.Items.Clear()
-            id_one()
+            clear_id_table()
 
             For i4a = 1 To UBound(arr2, 2)
                 ' Each item shows the column letter with its header cell, for example "A列(Name)".
@@ -482,7 +482,7 @@ Partial Public Class Form1
 
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
-        teste()
+        compare_tables()
     End Sub
 
 

@@ -51,15 +51,14 @@ Partial Public Class Form1
         Dim c As Integer = 0
         ' A new window opens on every click for table A. Table B uses the default Form12_ytb_b
         ' instance, which is cleared and reused.
-        Dim arr_daor As Form12_yuantable_a
-        arr_daor = New Form12_yuantable_a
+        Dim preview_a As New Form12_yuantable_a
 
         Try
             If arr1 Is Nothing Then
                 MsgBox("A表无导入无数据")
                 Exit Sub
             End If
-            With arr_daor.DataGridView1
+            With preview_a.DataGridView1
                 .Columns.Clear()
                 ' arr1 is read from index 1 in both dimensions, so row 0 and column 0 are never
                 ' shown.
@@ -87,7 +86,7 @@ Partial Public Class Form1
                     Next
                 Next
             End With
-            arr_daor.Show()
+            preview_a.Show()
             Exit Sub
 
 
@@ -151,7 +150,7 @@ Partial Public Class Form1
             ' The unmatched-row arrays are only filled by a comparison, so one must have been run
             ' first.
             If panduan = "未对比" Then
-                MsgBox("请点击开始对比", , str)
+                MsgBox("请点击开始对比", , app_title)
                 Exit Sub
             End If
             i = 0
@@ -160,11 +159,11 @@ Partial Public Class Form1
                 .DataGridView2.Columns.Clear()
             End With
             If arr1 Is Nothing Then
-                MsgBox("请选择A表数据", , str)
+                MsgBox("请选择A表数据", , app_title)
                 Exit Sub
             End If
             If arr2 Is Nothing Then
-                MsgBox("请选择B表数据", , str)
+                MsgBox("请选择B表数据", , app_title)
                 Exit Sub
             End If
             ' Setting Value above Maximum throws. The +7 leaves room for the offset of 5 used
@@ -313,7 +312,7 @@ Partial Public Class Form1
 
     Private Sub Button8_Click_1(sender As Object, e As EventArgs) Handles Button8.Click
         row_cler()
-        id_one()
+        clear_id_table()
         MessageBox.Show("主列已全部清除")
 
     End Sub
@@ -357,7 +356,7 @@ Partial Public Class Form1
             MessageBox.Show(ex.ToString)
         End Try
     End Sub
-    Public Sub id_one()
+    Public Sub clear_id_table()
         GroupBox1.Controls.Clear()
         ' The labels, both dictionaries and gr_row are reset together, so the counter keeps
         ' matching the number of labels.

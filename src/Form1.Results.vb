@@ -173,7 +173,7 @@ Partial Public Class Form1
     Private Sub ComboBox3_tabrow_a_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox3_tabrow_a.SelectedValueChanged
         Try
 
-            Dim test2 As Integer
+            Dim i As Integer
             ' The row number is read after the first character of the combo text, so rows 1 to 10
             ' can be chosen. Text with no number there gives 0, and no row becomes bold.
             ir_table_a = Val(Mid(ComboBox3_tabrow_a.Text, 2))
@@ -181,19 +181,19 @@ Partial Public Class Form1
             ' Only the first ten grid rows are restyled: the chosen row becomes bold and the rest
             ' regular. With fewer than ten rows, the loop stops at the last row that exists.
             If DataGridView1.Rows.Count < 10 Then
-                For test2 = 0 To DataGridView1.Rows.Count - 1
-                    If test2 = ir_table_a - 1 Then
+                For i = 0 To DataGridView1.Rows.Count - 1
+                    If i = ir_table_a - 1 Then
                         DataGridView1.Rows.Item(ir_table_a - 1).DefaultCellStyle.Font = New Font("宋体", 9, FontStyle.Bold)   '修改标题字体
                     Else
-                        DataGridView1.Rows.Item(test2).DefaultCellStyle.Font = New Font("宋体", 9, FontStyle.Regular)   '修改标题字体
+                        DataGridView1.Rows.Item(i).DefaultCellStyle.Font = New Font("宋体", 9, FontStyle.Regular)   '修改标题字体
                     End If
                 Next
             Else
-                For test2 = 0 To 9
-                    If test2 = ir_table_a - 1 Then
+                For i = 0 To 9
+                    If i = ir_table_a - 1 Then
                         DataGridView1.Rows.Item(ir_table_a - 1).DefaultCellStyle.Font = New Font("宋体", 9, FontStyle.Bold)   '修改标题字体
                     Else
-                        DataGridView1.Rows.Item(test2).DefaultCellStyle.Font = New Font("宋体", 9, FontStyle.Regular)   '修改标题字体
+                        DataGridView1.Rows.Item(i).DefaultCellStyle.Font = New Font("宋体", 9, FontStyle.Regular)   '修改标题字体
                     End If
                 Next
             End If
@@ -248,7 +248,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
-        Dim blank_tmp As Boolean = False
+        Dim text_format As Boolean = False
 
 
         If (mrrx Is Nothing) Or (mrrb Is Nothing) Or (mrrar1 Is Nothing) Or (mrrar2 Is Nothing) Then
@@ -264,7 +264,7 @@ Partial Public Class Form1
 
             ' 导出
             If MsgBox("是否将导出Excel格式设置为文本，如有长数字需显示建议设为文本", vbYesNo) = vbYes Then
-                blank_tmp = True
+                text_format = True
             End If
 
             ' Each UBound is a row count minus one, so adding 6 gives the total rows of the six
@@ -280,7 +280,7 @@ Partial Public Class Form1
 
             Appsheet = appworkbook.worksheets(1)    '选择第一个工作表
             Appsheet.name = "两表不同"  '工作表名称
-            If blank_tmp = True Then
+            If text_format = True Then
                 ' The text format is set before the values are written; Excel keeps long digit
                 ' strings as text only if the cell is already text when the value arrives.
                 Appsheet.Range("a1").Resize(UBound(mrrb, 1) + 1, UBound(mrrb, 2) + 1).NumberFormatLocal = "@"
@@ -292,7 +292,7 @@ Partial Public Class Form1
 
             Appsheet = appworkbook.worksheets(2)
             Appsheet.name = "两表相同"
-            If blank_tmp = True Then
+            If text_format = True Then
                 Appsheet.Range("a1").Resize(UBound(mrrx, 1) + 1, UBound(mrrx, 2) + 1).NumberFormatLocal = "@"
             End If
             Appsheet.Range("a1").Resize(UBound(mrrx, 1) + 1, UBound(mrrx, 2) + 1) = mrrx
@@ -300,7 +300,7 @@ Partial Public Class Form1
 
             Appsheet = appworkbook.worksheets(3)
             Appsheet.name = "A表有B表无"
-            If blank_tmp = True Then
+            If text_format = True Then
                 Appsheet.Range("a1").Resize(UBound(mrrar1, 1) + 1, UBound(mrrar1, 2) + 1).NumberFormatLocal = "@"
             End If
             Appsheet.Range("a1").Resize(UBound(mrrar1, 1) + 1, UBound(mrrar1, 2) + 1) = mrrar1
@@ -308,7 +308,7 @@ Partial Public Class Form1
 
             Appsheet = appworkbook.worksheets(4)
             Appsheet.name = "B表有A表无"
-            If blank_tmp = True Then
+            If text_format = True Then
                 Appsheet.Range("a1").Resize(UBound(mrrar2, 1) + 1, UBound(mrrar2, 2) + 1).NumberFormatLocal = "@"
             End If
             Appsheet.Range("a1").Resize(UBound(mrrar2, 1) + 1, UBound(mrrar2, 2) + 1) = mrrar2
@@ -316,7 +316,7 @@ Partial Public Class Form1
 
             Appsheet = appworkbook.worksheets(5)
             Appsheet.name = "A表主列非一性"
-            If blank_tmp = True Then
+            If text_format = True Then
                 Appsheet.Range("a1").Resize(UBound(mrr_not_id_ar1, 1) + 1, UBound(mrr_not_id_ar1, 2) + 1).NumberFormatLocal = "@"
             End If
             Appsheet.Range("a1").Resize(UBound(mrr_not_id_ar1, 1) + 1, UBound(mrr_not_id_ar1, 2) + 1) = mrr_not_id_ar1
@@ -324,7 +324,7 @@ Partial Public Class Form1
 
             Appsheet = appworkbook.worksheets(6)
             Appsheet.name = "B表主列非一性"
-            If blank_tmp = True Then
+            If text_format = True Then
                 Appsheet.Range("a1").Resize(UBound(mrr_not_id_ar2, 1) + 1, UBound(mrr_not_id_ar2, 2) + 1).NumberFormatLocal = "@"
             End If
             Appsheet.Range("a1").Resize(UBound(mrr_not_id_ar2, 1) + 1, UBound(mrr_not_id_ar2, 2) + 1) = mrr_not_id_ar2

@@ -218,7 +218,7 @@ Partial Public Class Form1
             DataGridView1.Rows.Item(Val(Mid(ComboBox3_tabrow_a.Text, 2)) - 1).DefaultCellStyle.Font = New Font("宋体", 9, FontStyle.Bold)
             GroupBox1.Controls.Clear()
             ComboBox1.Items.Clear()
-            id_one() '将主键设置加入到组合列表中以备选择设置所有行的主键
+            clear_id_table() '将主键设置加入到组合列表中以备选择设置所有行的主键
             '统计需要的行数并将
             For iic = 1 To UBound(arr1, 2)
                 ' Each item joins the column name with that column's header cell. For example,

@@ -6,8 +6,8 @@ Option Compare Text
 Public Class Form3
     Dim colt As Short
     Dim fr7jdt As New Form7jinduline
-    Dim hu_a As Boolean = False
-    Dim hu_b As Boolean = False
+    Dim appended_a As Boolean = False
+    Dim appended_b As Boolean = False
 
     ''' <summary>
     ''' When rsr equals fcf, export is refused with a message; otherwise daochu_excel runs under
@@ -80,7 +80,7 @@ Public Class Form3
 
     Private Sub Button2_Click_1(sender As Object, e As EventArgs) Handles Button2.Click
         ' Columns are appended once; a second click would otherwise add another full set.
-        If hu_a Then
+        If appended_a Then
             MsgBox("A表数据已附表上")
             Exit Sub
         End If
@@ -109,12 +109,12 @@ Public Class Form3
 
             Next
         End With
-        hu_a = True
+        appended_a = True
     End Sub
 
     Private Sub Button3_Click_1(sender As Object, e As EventArgs) Handles Button3.Click
         ' Same steps as Button2_Click_1, using arr2 and d_id_table_b_row_bt.
-        If hu_b Then
+        If appended_b Then
             MsgBox("B表数据已附表上")
             Exit Sub
         End If
@@ -137,7 +137,7 @@ Public Class Form3
                 End If
             Next
         End With
-        hu_b = True
+        appended_b = True
     End Sub
 
 

@@ -78,7 +78,7 @@ Public Class Form9chachong
     End Sub
 
     Private Sub Button2_excel_Click(sender As Object, e As EventArgs) Handles Button2_excel.Click
-        Dim gg As Boolean
+        Dim text_format As Boolean
         Try
             If fcf = rsr Then
                 MsgBox(Label3.Text)
@@ -95,7 +95,7 @@ Public Class Form9chachong
                     Next
                 Next
                 If MsgBox("是否将导出Excel格式设置为文本，如有长数字需显示建议设为文本", vbYesNo) = vbYes Then
-                    gg = True
+                    text_format = True
                 End If
                 appworkbook = appexcel.Workbooks.Add '创建n个工作表
                 appexcel.Visible = True
@@ -103,7 +103,7 @@ Public Class Form9chachong
 
                 ' The text format must be set before the values are written, or long numbers are
                 ' already converted.
-                If gg Then Appsheet.Range("a1").Resize(UBound(colvalue, 1) + 1, UBound(colvalue, 2) + 1).NumberFormatLocal = "@"
+                If text_format Then Appsheet.Range("a1").Resize(UBound(colvalue, 1) + 1, UBound(colvalue, 2) + 1).NumberFormatLocal = "@"
                 Appsheet.Range("a1").Resize(UBound(colvalue, 1) + 1, UBound(colvalue, 2) + 1).Value = colvalue
                 Form1.SaveFileDialog1.Filter = "EXCEL文件(*.xlsx,*.xls,*.csv)|*.xlsx;*.xls;*.csv"
                 Form1.SaveFileDialog1.Title = "保存文件"

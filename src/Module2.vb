@@ -60,7 +60,7 @@ Module Module2
     Public mrr_not_id_ar1(,) As Object
     Public mrr_not_id_ar2(,) As Object
     Public form_arr(10)
-    Public str As String = "小东Excel两表对比助手"
+    Public app_title As String = "小东Excel两表对比助手"
     Public iccut As Short
     Public columnsmax As String = "A"
     Public x_r As Long = 0

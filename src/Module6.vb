@@ -18,7 +18,7 @@ Module Module6
     Public Sub daochu_excel()
         Dim i As Long
         Dim j As Integer
-        Dim xianzhi As Boolean
+        Dim text_format As Boolean
         Try
             If mrrx Is Nothing Or mrrb Is Nothing Or mrrar1 Is Nothing Or mrrar2 Is Nothing Then
                 MessageBox.Show("请先点击开始对比")
@@ -31,7 +31,7 @@ Module Module6
                 Exit Sub
             End If
             ' Text format keeps Excel from turning long digit strings into rounded numbers.
-            If MsgBox("是否将导出Excel格式设置为文本，如有长数字需显示建议设为文本", MsgBoxStyle.YesNo) = vbYes Then xianzhi = True
+            If MsgBox("是否将导出Excel格式设置为文本，如有长数字需显示建议设为文本", MsgBoxStyle.YesNo) = vbYes Then text_format = True
             Form1.ToolStripProgressBar1.Minimum = 0
             Module2.appworkbook = Module2.appexcel.Workbooks.Add
             Module2.appexcel.Visible = True
@@ -48,7 +48,7 @@ Module Module6
                     Dim mrr(0 To .Rows.Count, 0 To .Columns.Count)
                     ' The text format must be set before the values are written. Cells already
                     ' stored as numbers stay numbers when the format changes later.
-                    If xianzhi Then Module2.Appsheet.Range("a1").Resize(.Rows.Count + 1, .Columns.Count + 1).NumberFormatLocal = "@"
+                    If text_format Then Module2.Appsheet.Range("a1").Resize(.Rows.Count + 1, .Columns.Count + 1).NumberFormatLocal = "@"
                     For i = 0 To .Rows.Count - 1
                         For j = 0 To .Columns.Count - 1
                             mrr(i, j) = .Rows(i).Cells(j).Value
@@ -66,7 +66,7 @@ Module Module6
             ElseIf Module2.Appsheet.name = "两表相同" Then
                 With Form8.DataGridView1
                     Dim mrr(0 To .Rows.Count, 0 To .Columns.Count)
-                    If xianzhi Then Module2.Appsheet.Range("a1").Resize(.Rows.Count + 1, .Columns.Count + 1).NumberFormatLocal = "@"
+                    If text_format Then Module2.Appsheet.Range("a1").Resize(.Rows.Count + 1, .Columns.Count + 1).NumberFormatLocal = "@"
                     For i = 0 To .Rows.Count - 1
                         For j = 0 To .Columns.Count - 1
                             mrr(i, j) = .Rows(i).Cells(j).Value
@@ -75,13 +75,13 @@ Module Module6
                     Module2.Appsheet.Range("a1").Resize(UBound(mrr) + 1, UBound(mrr, 2) + 1) = mrr
                 End With
             ElseIf Module2.Appsheet.name = "A表有B表无" Then
-                If xianzhi Then Module2.Appsheet.Range("a1").Resize(UBound(mrrar1) + 1, UBound(mrrar1, 2) + 1).NumberFormatLocal = "@"
+                If text_format Then Module2.Appsheet.Range("a1").Resize(UBound(mrrar1) + 1, UBound(mrrar1, 2) + 1).NumberFormatLocal = "@"
                 Module2.Appsheet.Range("a1").Resize(UBound(mrrar1) + 1, UBound(mrrar1, 2) + 1) = mrrar1
             ElseIf Module2.Appsheet.name = "B表有A表无" Then
-                If xianzhi Then Module2.Appsheet.Range("a1").Resize(UBound(mrrar2) + 1, UBound(mrrar2, 2) + 1).NumberFormatLocal = "@"
+                If text_format Then Module2.Appsheet.Range("a1").Resize(UBound(mrrar2) + 1, UBound(mrrar2, 2) + 1).NumberFormatLocal = "@"
                 Module2.Appsheet.Range("a1").Resize(UBound(mrrar2) + 1, UBound(mrrar2, 2) + 1) = mrrar2
             ElseIf Module2.Appsheet.name = "原表A" Then
-                If xianzhi Then Module2.Appsheet.Range("a1").Resize(UBound(arr1) + 1, UBound(arr1, 2) + 1).NumberFormatLocal = "@"
+                If text_format Then Module2.Appsheet.Range("a1").Resize(UBound(arr1) + 1, UBound(arr1, 2) + 1).NumberFormatLocal = "@"
                 Module2.Appsheet.Range("a1").Resize(UBound(arr1), UBound(arr1, 2)) = arr1
                 j = UBound(arr1, 2)
                 ' Entry i of arrcolor paints sheet row i across j columns, so its indices must
@@ -99,7 +99,7 @@ Module Module6
                     End If
                 Next
             ElseIf Module2.Appsheet.name = "原表B" Then
-                If xianzhi Then Module2.Appsheet.Range("a1").Resize(UBound(arr2) + 1, UBound(arr2, 2) + 1).NumberFormatLocal = "@"
+                If text_format Then Module2.Appsheet.Range("a1").Resize(UBound(arr2) + 1, UBound(arr2, 2) + 1).NumberFormatLocal = "@"
                 Module2.Appsheet.Range("a1").Resize(UBound(arr2), UBound(arr2, 2)) = arr2
                 j = UBound(arr2, 2)
                 For i = 1 To UBound(arrcolor)
@@ -114,7 +114,7 @@ Module Module6
                     End If
                 Next
             ElseIf Module2.Appsheet.name = "A表主列非一性" Then
-                If xianzhi Then Module2.Appsheet.Range("a1").Resize(UBound(mrr_not_id_ar1) + 1, UBound(mrr_not_id_ar1, 2) + 1).NumberFormatLocal = "@"
+                If text_format Then Module2.Appsheet.Range("a1").Resize(UBound(mrr_not_id_ar1) + 1, UBound(mrr_not_id_ar1, 2) + 1).NumberFormatLocal = "@"
                 Module2.Appsheet.Range("a1").Resize(UBound(mrr_not_id_ar1), UBound(mrr_not_id_ar1, 2)) = mrr_not_id_ar1
                 ' This overwrites the shared name, so callers must set dao_name_string again
                 ' before the next export.
@@ -123,7 +123,7 @@ Module Module6
                 ' second one.
                 Module2.Appsheet = Module2.appworkbook.worksheets(2)
                 Module2.Appsheet.name = dao_name_string
-                If xianzhi Then Module2.Appsheet.Range("a1").Resize(UBound(mrr_not_id_ar2) + 1, UBound(mrr_not_id_ar2, 2) + 1).NumberFormatLocal = "@"
+                If text_format Then Module2.Appsheet.Range("a1").Resize(UBound(mrr_not_id_ar2) + 1, UBound(mrr_not_id_ar2, 2) + 1).NumberFormatLocal = "@"
                 Module2.Appsheet.Range("a1").Resize(UBound(mrr_not_id_ar2), UBound(mrr_not_id_ar2, 2)) = mrr_not_id_ar2
             End If
             ' Borders go only on the sheet currently held. In the duplicate-key case, that is the
