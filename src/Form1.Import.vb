@@ -26,10 +26,10 @@ Partial Public Class Form1
 
     'B表读取excel文件
     Public Sub du_ex_B()
-        Dim i4a1 As Long = 0
-        Dim i2a As Long = 0
-        Dim i4ad As Byte
-        Dim i6a As Byte = 1
+        Dim grid_row As Long = 0
+        Dim ic_row As Long = 0
+        Dim ic_col As Byte
+        Dim row_intable_b As Byte = 1
 
         ' With no mqcstr, the 30-row fcf limit always applies.
         If Len(mqcstr) = 0 Then
@@ -65,16 +65,16 @@ Partial Public Class Form1
             ' Columns are capped at 26 because grid headers are built with Chr(64 + n), which
             ' gives the letters A to Z only for n from 1 to 26.
             If Appsheet.UsedRange.columns.count > 26 Then
-                i4ad = 26
+                ic_col = 26
             Else
-                i4ad = Appsheet.UsedRange.columns.count
+                ic_col = Appsheet.UsedRange.columns.count
 
             End If
 
 
             ' Reads from cell A1, whatever the used range's own start, into a 1-based
             ' two-dimensional array. Every later step uses this array, not the sheet.
-            arr2 = Appsheet.cells(1, 1).resize(Appsheet.UsedRange.rows.count, i4ad).value
+            arr2 = Appsheet.cells(1, 1).resize(Appsheet.UsedRange.rows.count, ic_col).value
 
 
             ' Excel is closed here, so sheet data is only available through arr2 from this point
@@ -146,53 +146,53 @@ Partial Public Class Form1
 
             ' Finds the header row by scanning the first 10 rows, or all rows when there are 10 or
             ' fewer. It takes the first row whose non-empty cells reach Int(columns * 0.8). For
-            ' example, 12 columns needs 9 cells, since Int(9.6) is 9. If no row qualifies, i6a
-            ' keeps its default of 1.
+            ' example, 12 columns needs 9 cells, since Int(9.6) is 9. If no row qualifies,
+            ' row_intable_b keeps its default of 1.
             If UBound(arr2, 1) > 10 Then
-                Dim i4a = 0
-                Dim i4b = 0
-                For i2a = 1 To 10
-                    For i4a = 1 To UBound(arr2, 2)
+                Dim iic = 0
+                Dim filled_cells = 0
+                For ic_row = 1 To 10
+                    For iic = 1 To UBound(arr2, 2)
 
-                        If arr2(i2a, i4a) Is Nothing Then
+                        If arr2(ic_row, iic) Is Nothing Then
 
                         Else
 
-                            i4b = i4b + 1
+                            filled_cells = filled_cells + 1
 
                         End If
 
                     Next
 
-                    If i4b >= Int(UBound(arr2, 2) * 0.8) Then
-                        i6a = i2a
+                    If filled_cells >= Int(UBound(arr2, 2) * 0.8) Then
+                        row_intable_b = ic_row
                         Exit For
                     Else
                         ' The count is reset so each row is judged on its own cells.
-                        i4b = 0
+                        filled_cells = 0
                     End If
                 Next
             Else
-                Dim i4a = 0
-                Dim i4b = 0
-                For i2a = 1 To UBound(arr2, 1)
-                    For i4a = 1 To UBound(arr2, 2)
+                Dim iic = 0
+                Dim filled_cells = 0
+                For ic_row = 1 To UBound(arr2, 1)
+                    For iic = 1 To UBound(arr2, 2)
 
-                        If arr2(i2a, i4a) Is Nothing Then
+                        If arr2(ic_row, iic) Is Nothing Then
 
                         Else
 
-                            i4b = i4b + 1
+                            filled_cells = filled_cells + 1
 
                         End If
 
                     Next
 
-                    If i4b >= Int(UBound(arr2, 2) * 0.8) Then
-                        i6a = i2a
+                    If filled_cells >= Int(UBound(arr2, 2) * 0.8) Then
+                        row_intable_b = ic_row
                         Exit For
                     Else
-                        i4b = 0
+                        filled_cells = 0
                     End If
                 Next
             End If
@@ -202,9 +202,9 @@ Partial Public Class Form1
             ComboBox5_up.Items.Clear()
 
 
-            For i4a = 1 To UBound(arr2, 2)
-                DataGridView2.Columns.Add(Chr(64 + i4a) & "列", Chr(64 + i4a) & "列")
-                DataGridView2.Columns(i4a - 1).SortMode = DataGridViewColumnSortMode.NotSortable
+            For iic = 1 To UBound(arr2, 2)
+                DataGridView2.Columns.Add(Chr(64 + iic) & "列", Chr(64 + iic) & "列")
+                DataGridView2.Columns(iic - 1).SortMode = DataGridViewColumnSortMode.NotSortable
             Next
 
             DataGridView2.DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomCenter
@@ -215,18 +215,18 @@ Partial Public Class Form1
 
                 ToolStripProgressBar1.Maximum = UBound(arr2, 1) + 30
 
-                For i2a = 1 To UBound(arr2, 1)
-                    ToolStripProgressBar1.Value = i2a + 29
+                For ic_row = 1 To UBound(arr2, 1)
+                    ToolStripProgressBar1.Value = ic_row + 29
 
-                    ComboBox5_up.Items.Add(i2a)
-                    ComboBox5_down.Items.Add(i2a)
-                    i4a1 = DataGridView2.Rows.Add()
+                    ComboBox5_up.Items.Add(ic_row)
+                    ComboBox5_down.Items.Add(ic_row)
+                    grid_row = DataGridView2.Rows.Add()
 
-                    DataGridView2.Rows(i4a1).HeaderCell.Value = i2a.ToString
+                    DataGridView2.Rows(grid_row).HeaderCell.Value = ic_row.ToString
 
-                    For i4a = 1 To UBound(arr2, 2)
+                    For iic = 1 To UBound(arr2, 2)
 
-                        DataGridView2.Rows(i4a1).Cells(i4a - 1).Value = arr2(i2a, i4a)
+                        DataGridView2.Rows(grid_row).Cells(iic - 1).Value = arr2(ic_row, iic)
 
                     Next
                 Next
@@ -241,13 +241,13 @@ Partial Public Class Form1
                     CheckBox2.Checked = True
                 End If
 
-                For i2a = 1 To UBound(arr2, 1)
-                    ToolStripProgressBar1.Value = i2a
+                For ic_row = 1 To UBound(arr2, 1)
+                    ToolStripProgressBar1.Value = ic_row
 
 
-                    ComboBox5_up.Items.Add(i2a)
+                    ComboBox5_up.Items.Add(ic_row)
 
-                    ComboBox5_down.Items.Add(i2a)
+                    ComboBox5_down.Items.Add(ic_row)
 
                 Next
 
@@ -256,37 +256,37 @@ Partial Public Class Form1
                 ' needs 100000 or more.
                 If CheckBox2.Checked = True Then
                     ToolStripProgressBar1.Maximum = 130
-                    i2a = 1
-                    Do While i2a <= 100
+                    ic_row = 1
+                    Do While ic_row <= 100
 
-                        ToolStripProgressBar1.Value = i2a + 29
+                        ToolStripProgressBar1.Value = ic_row + 29
 
-                        i4a1 = DataGridView2.Rows.Add()
+                        grid_row = DataGridView2.Rows.Add()
 
-                        DataGridView2.Rows(i4a1).HeaderCell.Value = i2a.ToString
+                        DataGridView2.Rows(grid_row).HeaderCell.Value = ic_row.ToString
 
-                        For i4a = 1 To UBound(arr2, 2)
+                        For iic = 1 To UBound(arr2, 2)
 
-                            DataGridView2.Rows(i4a1).Cells(i4a - 1).Value = arr2(i2a, i4a)
+                            DataGridView2.Rows(grid_row).Cells(iic - 1).Value = arr2(ic_row, iic)
 
                         Next
-                        i2a = i2a + 1
+                        ic_row = ic_row + 1
                     Loop
-                    i4a1 = DataGridView2.Rows.Add()
-                    DataGridView2.Rows(i4a1).Cells(0).Value = "往下略，数据已全部读入软件，只是下方不显示"
+                    grid_row = DataGridView2.Rows.Add()
+                    DataGridView2.Rows(grid_row).Cells(0).Value = "往下略，数据已全部读入软件，只是下方不显示"
                 Else
 
                     ToolStripProgressBar1.Maximum = UBound(arr2, 1) + 30
 
-                    For i2a = 1 To UBound(arr2, 1)
-                        ToolStripProgressBar1.Value = i2a + 29
-                        i4a1 = DataGridView2.Rows.Add()
+                    For ic_row = 1 To UBound(arr2, 1)
+                        ToolStripProgressBar1.Value = ic_row + 29
+                        grid_row = DataGridView2.Rows.Add()
 
-                        DataGridView2.Rows(i4a1).HeaderCell.Value = i2a.ToString
+                        DataGridView2.Rows(grid_row).HeaderCell.Value = ic_row.ToString
 
-                        For i4a = 1 To UBound(arr2, 2)
+                        For iic = 1 To UBound(arr2, 2)
 
-                            DataGridView2.Rows(i4a1).Cells(i4a - 1).Value = arr2(i2a, i4a)
+                            DataGridView2.Rows(grid_row).Cells(iic - 1).Value = arr2(ic_row, iic)
 
                         Next
                     Next
@@ -294,13 +294,13 @@ Partial Public Class Form1
             End If
 
 
-            ' Picker items are the row numbers 1 to n at indexes 0 to n-1. So index i6a selects
-            ' the row after the header, or the last row when the header is the last, and index n-1
-            ' selects the last row.
-            ComboBox5_up.SelectedIndex = Math.Min(i6a, UBound(arr2, 1) - 1)
+            ' Picker items are the row numbers 1 to n at indexes 0 to n-1. So index row_intable_b
+            ' selects the row after the header, or the last row when the header is the last, and
+            ' index n-1 selects the last row.
+            ComboBox5_up.SelectedIndex = Math.Min(row_intable_b, UBound(arr2, 1) - 1)
             ComboBox5_down.SelectedIndex = UBound(arr2, 1) - 1
 
-            ComboBox3_tabrow_b.SelectedIndex = i6a - 1
+            ComboBox3_tabrow_b.SelectedIndex = row_intable_b - 1
 
             ' The grid row to bold is the number after the picker text's first character, minus one.
             DataGridView2.Rows(Val(Mid(ComboBox3_tabrow_b.Text, 2)) - 1).DefaultCellStyle.Font = New System.Drawing.Font("宋体", 9, FontStyle.Bold)
@@ -308,20 +308,20 @@ Partial Public Class Form1
             ComboBox2.Items.Clear()
             clear_id_table()
 
-            For i4a = 1 To UBound(arr2, 2)
+            For iic = 1 To UBound(arr2, 2)
                 ' Each item shows the column letter with its header cell, for example "A列(Name)".
-                ComboBox2.Items.Add(DataGridView2.Columns(i4a - 1).HeaderText & "(" & DataGridView2.Rows(i6a - 1).Cells(i4a - 1).Value & ")")
+                ComboBox2.Items.Add(DataGridView2.Columns(iic - 1).HeaderText & "(" & DataGridView2.Rows(row_intable_b - 1).Cells(iic - 1).Value & ")")
             Next
 
-            ' i4a1 is the index of the last grid row added. In preview mode it is 100, which gives
-            ' width 55.
-            If i4a1 < 100 Then
+            ' grid_row is the index of the last grid row added. In preview mode it is 100, which
+            ' gives width 55.
+            If grid_row < 100 Then
                 DataGridView2.RowHeadersWidth = 50
-            ElseIf i4a1 < 1000 Then
+            ElseIf grid_row < 1000 Then
                 DataGridView2.RowHeadersWidth = 55
-            ElseIf i4a1 < 10000 Then
+            ElseIf grid_row < 10000 Then
                 DataGridView2.RowHeadersWidth = 70
-            ElseIf i4a1 < 100000 Then
+            ElseIf grid_row < 100000 Then
                 DataGridView2.RowHeadersWidth = 85
             Else
                 DataGridView2.RowHeadersWidth = 100
@@ -496,9 +496,9 @@ Partial Public Class Form1
     Private Sub Button4bt_Click(sender As Object, e As EventArgs) Handles Button4bt.Click
         Try
 
-            Dim i4a As Long = 0
-            Dim i2a As Int16 = 0
-            Dim i4a1 As Long = 0
+            Dim i_tmp As Long = 0
+            Dim ii_tmp As Int16 = 0
+            Dim ipos_tmp As Long = 0
 
             ' panduan is reset to "未对比" whenever a file is loaded or TextBox3 changes. Results can
             ' only be shown after a new comparison.
@@ -523,68 +523,68 @@ Partial Public Class Form1
                     .RowsDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
                     .ColumnHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
 
-                    For i2a = 0 To UBound(mrrb, 2)
+                    For ii_tmp = 0 To UBound(mrrb, 2)
 
                         ' Column names are letters from A, starting at Chr(65), and two letters
                         ' from AA after Z.
-                        .Columns.Add(i2a + 1, If(i2a < 26, Chr(i2a + 65), Chr(i2a \ 26 + 64) & Chr(i2a Mod 26 + 65)))
+                        .Columns.Add(ii_tmp + 1, If(ii_tmp < 26, Chr(ii_tmp + 65), Chr(ii_tmp \ 26 + 64) & Chr(ii_tmp Mod 26 + 65)))
 
-                        .Columns(i2a).SortMode = DataGridViewColumnSortMode.NotSortable
+                        .Columns(ii_tmp).SortMode = DataGridViewColumnSortMode.NotSortable
 
                     Next
 
                     ' Copies mrrb rows 0 to b_r, so b_r is the index of the last row.
-                    For i4a = 0 To b_r
+                    For i_tmp = 0 To b_r
 
-                        i4a1 = .Rows.Add()
+                        ipos_tmp = .Rows.Add()
 
-                        .Rows(i4a1).HeaderCell.Value = (i4a + 1).ToString
+                        .Rows(ipos_tmp).HeaderCell.Value = (i_tmp + 1).ToString
 
-                        For i2a = 0 To UBound(mrrb, 2)
+                        For ii_tmp = 0 To UBound(mrrb, 2)
 
-                            .Rows(i4a1).Cells(i2a).Value = mrrb(i4a, i2a)
+                            .Rows(ipos_tmp).Cells(ii_tmp).Value = mrrb(i_tmp, ii_tmp)
 
                         Next
 
                     Next
 
-                    ' i1a becomes the column after the first empty cell in row 0 of mrrb. If row 0
-                    ' has no empty cell, it stays 0 and comparison starts at column 0.
-                    Dim i1a As Integer = 0
+                    ' first_cmp_col becomes the column after the first empty cell in row 0 of mrrb.
+                    ' If row 0 has no empty cell, it stays 0 and comparison starts at column 0.
+                    Dim first_cmp_col As Integer = 0
 
-                    For i2a = 0 To UBound(mrrb, 2)
-                        If mrrb(0, i2a) = Nothing Then
-                            i1a = i2a + 1
+                    For ii_tmp = 0 To UBound(mrrb, 2)
+                        If mrrb(0, ii_tmp) = Nothing Then
+                            first_cmp_col = ii_tmp + 1
                             Exit For
                         End If
                     Next
 
                     ' Row 0 is skipped, so the first grid row is never marked red.
-                    For i4a = 1 To .Rows.Count - 1
+                    For i_tmp = 1 To .Rows.Count - 1
 
-                        ' Columns come in groups of three from i1a on. Only the first two of each
-                        ' group are compared; Option Compare Text makes this comparison ignore
-                        ' letter case, so "abc" and "ABC" are not marked red.
-                        For i2a = i1a To .Columns.Count - 1 Step 3
+                        ' Columns come in groups of three from first_cmp_col on. Only the first two
+                        ' of each group are compared; Option Compare Text makes this comparison
+                        ' ignore letter case, so "abc" and "ABC" are not marked red.
+                        For ii_tmp = first_cmp_col To .Columns.Count - 1 Step 3
 
-                            If CStr(.Rows(i4a).Cells(i2a).Value) <> CStr(.Rows(i4a).Cells(i2a + 1).Value) Then
+                            If CStr(.Rows(i_tmp).Cells(ii_tmp).Value) <> CStr(.Rows(i_tmp).Cells(ii_tmp + 1).Value) Then
 
-                                .Rows(i4a).Cells(i2a).Style.ForeColor = Color.Red
+                                .Rows(i_tmp).Cells(ii_tmp).Style.ForeColor = Color.Red
 
-                                .Rows(i4a).Cells(i2a + 1).Style.ForeColor = Color.Red
+                                .Rows(i_tmp).Cells(ii_tmp + 1).Style.ForeColor = Color.Red
 
                             End If
 
                         Next
                     Next
 
-                    If i4a1 < 100 Then
+                    If ipos_tmp < 100 Then
                         .RowHeadersWidth = 50
-                    ElseIf i4a1 < 1000 Then
+                    ElseIf ipos_tmp < 1000 Then
                         .RowHeadersWidth = 55
-                    ElseIf i4a1 < 10000 Then
+                    ElseIf ipos_tmp < 10000 Then
                         .RowHeadersWidth = 70
-                    ElseIf i4a1 < 100000 Then
+                    ElseIf ipos_tmp < 100000 Then
                         .RowHeadersWidth = 85
                     Else
                         .RowHeadersWidth = 100

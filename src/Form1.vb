@@ -19,7 +19,7 @@ Partial Public Class Form1
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
 
     Sub du_ex_A()
-        Dim a As Long = 0  '记录导入表B第一行，行数，用以确定导入表格范围
+        Dim grid_row As Long = 0  '记录导入表B第一行，行数，用以确定导入表格范围
         Dim ic_row As Long = 0  '工作表遍历的行数
         Dim ic_col As Byte
         Dim row_intable_a As Byte '记录表格头所在的行数，默认取1
@@ -111,36 +111,36 @@ Partial Public Class Form1
             ' The header search covers only the first 10 rows when there are 11 or more rows. If
             ' no row qualifies, row 1 is kept.
             If UBound(arr1, 1) >= 11 Then
-                Dim ic_isnull_row As Integer = 0
+                Dim filled_cells As Integer = 0
                 For ic_row = 1 To 10 '查找第几行内容最大时为表格头所在行
                     For iic = 1 To UBound(arr1, 2)
                         If Not arr1(ic_row, iic) Is Nothing Then
-                            ic_isnull_row += 1
+                            filled_cells += 1
                         End If
                     Next
                     ' A row counts as the header when at least 80% of its cells (rounded down) are
                     ' filled: 26 columns need 20 cells, and 3 columns need 2.
-                    If ic_isnull_row >= Int(UBound(arr1, 2) * 0.8) Then
+                    If filled_cells >= Int(UBound(arr1, 2) * 0.8) Then
                         row_intable_a = ic_row
                         Exit For
                     End If
                     ' The counter is declared outside the loop, so it must be reset before the
                     ' next row is counted.
-                    ic_isnull_row = 0
+                    filled_cells = 0
                 Next
             Else
-                Dim ic_isnull_row As Integer = 0
+                Dim filled_cells As Integer = 0
                 For ic_row = 1 To UBound(arr1, 1)
                     For iic = 1 To UBound(arr1, 2)
                         If Not arr1(ic_row, iic) Is Nothing Then
-                            ic_isnull_row += 1
+                            filled_cells += 1
                         End If
                     Next
-                    If ic_isnull_row >= Int(UBound(arr1, 2) * 0.8) Then
+                    If filled_cells >= Int(UBound(arr1, 2) * 0.8) Then
                         row_intable_a = ic_row
                         Exit For
                     End If
-                    ic_isnull_row = 0
+                    filled_cells = 0
                 Next
             End If
             ComboBox3_up.Items.Clear() '重置限制行数选择
@@ -162,10 +162,10 @@ Partial Public Class Form1
                     ToolStripProgressBar1.Value = ic_row + 29 '设置进度条
                     ComboBox3_up.Items.Add(ic_row)
                     ComboBox3_down.Items.Add(ic_row)
-                    a = DataGridView1.Rows.Add()
-                    DataGridView1.Rows.Item(a).HeaderCell.Value = ic_row.ToString  '设置标题
+                    grid_row = DataGridView1.Rows.Add()
+                    DataGridView1.Rows.Item(grid_row).HeaderCell.Value = ic_row.ToString  '设置标题
                     For iic = 1 To UBound(arr1, 2)
-                        DataGridView1.Rows.Item(a).Cells(iic - 1).Value = arr1(ic_row, iic)
+                        DataGridView1.Rows.Item(grid_row).Cells(iic - 1).Value = arr1(ic_row, iic)
                     Next
                 Next
             Else
@@ -186,22 +186,22 @@ Partial Public Class Form1
                     ToolStripProgressBar1.Maximum = 130 '设置进度条
                     For ic_row = 1 To 100   '设置处理第100行
                         ToolStripProgressBar1.Value = ic_row + 29 '设置进度条
-                        a = DataGridView1.Rows.Add()
-                        DataGridView1.Rows.Item(a).HeaderCell.Value = ic_row.ToString  '设置标题
+                        grid_row = DataGridView1.Rows.Add()
+                        DataGridView1.Rows.Item(grid_row).HeaderCell.Value = ic_row.ToString  '设置标题
                         For iic = 1 To UBound(arr1, 2)
-                            DataGridView1.Rows.Item(a).Cells(iic - 1).Value = arr1(ic_row, iic)
+                            DataGridView1.Rows.Item(grid_row).Cells(iic - 1).Value = arr1(ic_row, iic)
                         Next
                     Next
-                    a = DataGridView1.Rows.Add()
-                    DataGridView1.Rows.Item(a).Cells(0).Value = "往下略，数据已全部读入软件，只是下方不显示"
+                    grid_row = DataGridView1.Rows.Add()
+                    DataGridView1.Rows.Item(grid_row).Cells(0).Value = "往下略，数据已全部读入软件，只是下方不显示"
                 Else
                     ToolStripProgressBar1.Maximum = UBound(arr1, 1) + 30 '设置进度条
                     For ic_row = 1 To UBound(arr1, 1)  '将数组内容写到datagridview控件中
                         ToolStripProgressBar1.Value = ic_row + 29 '设置进度条
-                        a = DataGridView1.Rows.Add()
-                        DataGridView1.Rows.Item(a).HeaderCell.Value = ic_row.ToString  '设置标题
+                        grid_row = DataGridView1.Rows.Add()
+                        DataGridView1.Rows.Item(grid_row).HeaderCell.Value = ic_row.ToString  '设置标题
                         For iic = 1 To UBound(arr1, 2)
-                            DataGridView1.Rows.Item(a).Cells(iic - 1).Value = arr1(ic_row, iic)
+                            DataGridView1.Rows.Item(grid_row).Cells(iic - 1).Value = arr1(ic_row, iic)
                         Next
                     Next
                 End If
@@ -226,13 +226,13 @@ Partial Public Class Form1
                 ComboBox1.Items.Add(DataGridView1.Columns.Item(iic - 1).HeaderText + "(" & DataGridView1.Rows.Item(row_intable_a - 1).Cells(iic - 1).Value & ")")
             Next
             '表格行号宽度确定
-            If a < 100 Then
+            If grid_row < 100 Then
                 DataGridView1.RowHeadersWidth = 50
-            ElseIf a < 1000 Then
+            ElseIf grid_row < 1000 Then
                 DataGridView1.RowHeadersWidth = 55
-            ElseIf a < 10000 Then
+            ElseIf grid_row < 10000 Then
                 DataGridView1.RowHeadersWidth = 70
-            ElseIf a < 100000 Then
+            ElseIf grid_row < 100000 Then
                 DataGridView1.RowHeadersWidth = 85
             Else
                 DataGridView1.RowHeadersWidth = 100
